@@ -1,0 +1,4 @@
+Partial Class Form_Setting
+    Inherits System.Windows.Forms.Form
+
+End Class
