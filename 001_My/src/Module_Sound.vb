@@ -354,7 +354,7 @@ Module Module_Sound
     ''' 196616, and CALLBACK_FUNCTION is what makes the driver invoke the dwCallBack delegate.
     ''' </summary>
     <Flags> _
-    Public Enum WaveProcFlags
+    Public Enum CALLBACK
         CALLBACK_NULL = 0
         ''' CALLBACK_FUNCTION 
         ''' = 0x00030000l Callback procedure. 

@@ -503,4 +503,42 @@ End Class
         End Sub
     End Class
 
+Public Enum CLIPFORMAT As Short
+    CF_BITMAP = 2
+End Enum
+
+<ComImport(), Guid("00020D00-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
+Public Interface IRichEditOle
+    Function GetClientSite(ByRef lplpolesite As IOleClientSite) As Integer
+    Function GetObjectCount() As Integer
+    Function GetLinkCount() As Integer
+    Function GetObject(ByVal iob As Integer, <[In](), Out()> ByVal lpreobject As REOBJECT, ByVal dwFlags As Integer) As Integer
+    Function InsertObject(<[In]()> ByVal lpreobject As REOBJECT) As Integer
+End Interface
+
+<ComImport(), Guid("00000118-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
+Public Interface IOleClientSite
+End Interface
+
+<ComImport(), Guid("0000000B-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
+Public Interface IStorage
+End Interface
+
+<ComImport(), Guid("0000000A-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
+Public Interface ILockBytes
+End Interface
+
+<ComImport(), Guid("0000010E-0000-0000-C000-000000000046"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)> _
+Public Interface IDataObject
+    <PreserveSig()> Function GetData(ByRef pFormatetc As FORMATETC, ByRef pMedium As STGMEDIUM) As UInteger
+    <PreserveSig()> Function GetDataHere(ByRef pFormatetc As FORMATETC, ByRef pMedium As STGMEDIUM) As UInteger
+    <PreserveSig()> Function QueryGetData(ByRef pFormatetc As FORMATETC) As UInteger
+    <PreserveSig()> Function GetCanonicalFormatEtc(ByRef pFormatetcIn As FORMATETC, ByRef pFormatetcOut As FORMATETC) As UInteger
+    <PreserveSig()> Function SetData(ByRef pFormatetc As FORMATETC, ByRef pMedium As STGMEDIUM, ByVal fRelease As Boolean) As UInteger
+    <PreserveSig()> Function EnumFormatEtc(ByVal dwDirection As UInteger, ByVal penum As IEnumFORMATETC) As UInteger
+    <PreserveSig()> Function DAdvise(ByRef pFormatetc As FORMATETC, ByVal advf As Integer, ByVal pAdvSink As IAdviseSink, ByRef pdwConnection As UInteger) As UInteger
+    <PreserveSig()> Function DUnadvise(ByVal dwConnection As UInteger) As UInteger
+    <PreserveSig()> Function EnumDAdvise(ByRef ppenumAdvise As IEnumSTATDATA) As UInteger
+End Interface
+
 #End Region
