@@ -31,7 +31,9 @@ Partial Public Class Form_Main
             Catch
             End Try
 
-            End
+            ' Mono's Application.Exit holds its form list locked while it raises FormClosing, and
+            ' End waits for finalizers that need that list, so End runs once this close is over.
+            BeginInvoke(New MethodInvoker(Sub() End))
         End If
 
     End Sub
