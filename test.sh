@@ -7,11 +7,13 @@ cd "$(dirname "$0")"
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 
 if [ -z "${DISPLAY:-}" ]; then
-    Xvfb :77 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+    DISPLAYFILE=$(mktemp)
+    exec 5> >(read -r N; echo "$N" > "$DISPLAYFILE")
+    Xvfb -displayfd 5 -screen 0 1280x1024x24 >/dev/null 2>&1 &
     XVFB=$!
     trap 'kill $XVFB' EXIT
-    export DISPLAY=:77
-    sleep 2
+    for i in $(seq 50); do [ -s "$DISPLAYFILE" ] && break; sleep 0.2; done
+    export DISPLAY=:$(cat "$DISPLAYFILE")
 fi
 
 RUNHOME=$(mktemp -d)

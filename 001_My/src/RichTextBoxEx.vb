@@ -399,13 +399,14 @@ As Integer
 
 
         ''' <summary>
-        ''' Unlike InsertControl, this method has no Try, so interop exceptions reach the caller.
-        ''' The static object is built from the DataObject's bitmap using its mpFormatetc, and
-        ''' success is judged only by iObj, not by hresult.
+        ''' Like InsertControl, every failure is swallowed, so without RichEdit OLE (under Mono)
+        ''' the text goes on without the picture. The static object is built from the DataObject's
+        ''' bitmap using its mpFormatetc, and success is judged only by iObj, not by hresult.
         ''' </summary>
         Public Sub InsertImage(ByVal Control As DataObject, ByVal Position As Integer)
             If Control Is Nothing Then Exit Sub
 
+            Try
             Dim lpLockBytes As ILockBytes = Nothing
 
             Dim Storage As IStorage = Nothing
@@ -453,6 +454,7 @@ As Integer
             Marshal.ReleaseComObject(Storage)
 
             Marshal.ReleaseComObject(iObj)
+            Catch : End Try
 
         End Sub
 
