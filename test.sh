@@ -4,6 +4,7 @@
 # starts from a first start. Ends with a line "N passed, N failed".
 set -u
 cd "$(dirname "$0")"
+dotnet build 002_part/src/App.vbproj -nologo -v q || exit 1
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 
 if [ -z "${DISPLAY:-}" ]; then

@@ -30,7 +30,7 @@ Public Class Form_Main
             Case CurrentInfo.Complete
                 If Check_01.Checked Then
                     Try
-                        Process.Start(My.Computer.FileSystem.SpecialDirectories.ProgramFiles & ".\Core Messenger\Core Messenger.exe")
+                        Process.Start((My.Computer.FileSystem.SpecialDirectories.ProgramFiles & ".\Core Messenger\Core Messenger.exe").Replace("\", Path.DirectorySeparatorChar))
                     Catch
                     End Try
                 End If
@@ -82,19 +82,19 @@ Public Class Form_Main
         Label_06.Text = "파일을 확장 합니다."
         DisplayProgress(30)
         Try
-            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & ".\Core Messenger.exe", My.Resources.Resource_UI.Core_Messenger, False)
+            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & "\Core Messenger.exe", My.Resources.Resource_UI.Core_Messenger, False)
         Catch
             DisplayError("파일을 확장할 수 없습니다.")
             Exit Sub
         End Try
         Try
-            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & ".\Core Messenger Update.exe", My.Resources.Resource_UI.Core_Messenger_Update, False)
+            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & "\Core Messenger Update.exe", My.Resources.Resource_UI.Core_Messenger_Update, False)
         Catch
             DisplayError("파일을 확장할 수 없습니다.")
             Exit Sub
         End Try
         Try
-            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & ".\DirectShowLib.dll", My.Resources.Resource_UI.DirectShowLib, False)
+            My.Computer.FileSystem.WriteAllBytes(My.Computer.FileSystem.SpecialDirectories.Temp & ".\" & ProgramID & "\DirectShowLib.dll", My.Resources.Resource_UI.DirectShowLib, False)
         Catch
             DisplayError("파일을 확장할 수 없습니다.")
             Exit Sub
