@@ -6,6 +6,7 @@ set -u
 cd "$(dirname "$0")"
 dotnet build 002_part/src/App.vbproj -nologo -v q || exit 1
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
+dotnet build tests/Setup/SetupTests.vbproj -nologo -v q || exit 1
 
 if [ -z "${DISPLAY:-}" ]; then
     DISPLAYFILE=$(mktemp)
@@ -19,15 +20,24 @@ fi
 
 RUNHOME=$(mktemp -d)
 RUNNER=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe)
-HOME=$RUNHOME TMPDIR=$RUNHOME MONO_IOMAP=all mono "$RUNNER" tests/bin/Debug/net48/Tests.dll -noappdomain -parallel none -xml "$RUNHOME/result.xml"
-STATUS=$?
+STATUS=0
+# Each test assembly in its own process: the client's and the setup program's classes share names.
+for TESTS in tests/bin/Debug/net48/Tests.dll tests/Setup/bin/Debug/net48/SetupTests.dll; do
+    NAME=$(basename "$TESTS" .dll)
+    mkdir -p "$RUNHOME/$NAME"
+    HOME=$RUNHOME/$NAME TMPDIR=$RUNHOME/$NAME MONO_IOMAP=all mono "$RUNNER" "$TESTS" -noappdomain -parallel none -xml "$RUNHOME/$NAME.xml" || STATUS=1
+done
 
-python3 - "$RUNHOME/result.xml" <<'PY'
+python3 - "$RUNHOME"/*.xml <<'PY'
 import sys, xml.etree.ElementTree as ET
-try:
-    a = ET.parse(sys.argv[1]).getroot().find('assembly')
-    print(f"{a.get('passed')} passed, {int(a.get('failed')) + int(a.get('errors', 0))} failed")
-except Exception:
-    print("0 passed, 1 failed")
+passed = failed = 0
+for name in sys.argv[1:]:
+    try:
+        a = ET.parse(name).getroot().find('assembly')
+        passed += int(a.get('passed'))
+        failed += int(a.get('failed')) + int(a.get('errors', 0))
+    except Exception:
+        failed += 1
+print(f"{passed} passed, {failed} failed")
 PY
 exit $STATUS
