@@ -206,9 +206,9 @@ Public Class Class_Camera
             hr = GraphBuilder.AddFilter(ColorSpaceConverterC, "Color Space Converter")
             If hr < 0 Then Return False
 
-            ' The renderer is created from a fixed CLSID, and its input pin is looked up by the
-            ' name "VMR Input0" below.
-            VideoRenderer = Activator.CreateInstance(Type.GetTypeFromCLSID(New Guid("{B87BEB7B-8D29-423F-AE4D-6582C10175AC}")))
+            ' The renderer is the video mixing renderer (CLSID B87BEB7B-8D29-423F-AE4D-6582C10175AC),
+            ' and its input pin is looked up by the name "VMR Input0" below.
+            VideoRenderer = New VideoMixingRenderer
             hr = GraphBuilder.AddFilter(VideoRenderer, "Video Renderer")
             If hr < 0 Then Return False
 
@@ -420,12 +420,18 @@ Public Class Class_Camera
 
             Application.DoEvents()
 
-            ' The RGB24 frame is stored bottom-up, so the bitmap starts at the last row and uses a
-            ' negative stride. For example, at 640x480 the size is 921600, the scan starts at
-            ' 921600-1920 = 919680, and it moves back 1920 bytes per row. This assumes rows have
-            ' no padding beyond 3 × VideoWidth bytes.
-            Dim BitmapStride As Integer = -3 * VideoWidth
-            Dim BitmapImage As New Bitmap(VideoWidth, VideoHeight, BitmapStride, System.Drawing.Imaging.PixelFormat.Format24bppRgb, BufferData + (BufferSize - 3 * VideoWidth))
+            ' The RGB24 frame is stored bottom-up, so the bitmap's top row is copied from the last
+            ' row of the frame, and each next row from 3 × VideoWidth bytes before it. For example,
+            ' at 640x480 the size is 921600 and the top row starts at 921600-1920 = 919680. This
+            ' assumes rows have no padding beyond 3 × VideoWidth bytes.
+            Dim FrameData(BufferSize - 1) As Byte
+            Marshal.Copy(BufferData, FrameData, 0, BufferSize)
+            Dim BitmapImage As New Bitmap(VideoWidth, VideoHeight, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+            Dim BitmapData As System.Drawing.Imaging.BitmapData = BitmapImage.LockBits(New Rectangle(0, 0, VideoWidth, VideoHeight), System.Drawing.Imaging.ImageLockMode.WriteOnly, BitmapImage.PixelFormat)
+            For Row As Integer = 0 To VideoHeight - 1
+                Marshal.Copy(FrameData, BufferSize - 3 * VideoWidth * (Row + 1), BitmapData.Scan0 + Row * BitmapData.Stride, 3 * VideoWidth)
+            Next
+            BitmapImage.UnlockBits(BitmapData)
             BitmapImage.Save(MemoryStream, System.Drawing.Imaging.ImageFormat.Jpeg)
             BitmapImage.Dispose()
 
