@@ -6,7 +6,6 @@ Namespace DirectShowLib
 
     Friend Module HResults
         Friend Const S_FALSE As Integer = 1
-        Friend Const E_NOTIMPL As Integer = &H80004001
         Friend Const E_NOINTERFACE As Integer = &H80004002
         Friend Const E_UNEXPECTED As Integer = &H8000FFFF
         Friend Const VFW_E_NOT_CONNECTED As Integer = &H80040209
@@ -28,20 +27,43 @@ Namespace DirectShowLib
     End Module
 
     ''' <summary>
-    ''' Holds the filters' running state. It draws no video window: the IVideoWindow members answer
-    ''' E_NOTIMPL (Class_Camera does not check them), so the local preview panel stays empty.
+    ''' Holds the filters' running state. Its video window is the renderer's: a child picture of the
+    ''' owner window that shows, ten times a second while the graph runs, the frame reaching the
+    ''' renderer, stretched to the window's position.
     ''' </summary>
     Public Class FilterGraph
         Implements IGraphBuilder, IMediaControl, IMediaEvent, IVideoWindow
 
         Friend Running As Boolean
+        Private Renderer As VideoMixingRenderer
+        Private ReadOnly Window As New System.Windows.Forms.PictureBox With {.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage}
+        Private WithEvents FrameTimer As New System.Windows.Forms.Timer With {.Interval = 100}
 
         Private Function AddFilter(Filter As IBaseFilter, Name As String) As Integer Implements IGraphBuilder.AddFilter
             Dim Added As DsFilter = Filter
             Added.Graph = Me
             Added.Name = Name
+            If TypeOf Filter Is VideoMixingRenderer Then Renderer = Filter
             Return 0
         End Function
+
+        ''' <summary>
+        ''' The frame comes bottom-up in RGB24; the bitmap is filled top row first. The bitmap is 32-bpp
+        ''' (written through a 24-bpp lock), as libgdiplus draws a 24-bpp one black at its own size.
+        ''' </summary>
+        Private Sub FrameTimer_Tick(sender As Object, e As EventArgs) Handles FrameTimer.Tick
+            Dim Size As Size = Renderer.Pins(0).Format
+            Dim Data() As Byte = Renderer.Frame()
+            Dim Picture As New Bitmap(Size.Width, Size.Height)
+            Dim Bits As Imaging.BitmapData = Picture.LockBits(New Rectangle(Point.Empty, Size), Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format24bppRgb)
+            For Row As Integer = 0 To Size.Height - 1
+                Marshal.Copy(Data, (Size.Height - 1 - Row) * Size.Width * 3, Bits.Scan0 + Row * Bits.Stride, Size.Width * 3)
+            Next
+            Picture.UnlockBits(Bits)
+
+            If Window.Image IsNot Nothing Then Window.Image.Dispose()
+            Window.Image = Picture
+        End Sub
 
         ''' <summary>The output pin's frame size goes to both pins, if the input's filter takes it.</summary>
         Private Function ConnectDirect(PinOut As IPin, PinIn As IPin, Type As AMMediaType) As Integer Implements IGraphBuilder.ConnectDirect
@@ -58,28 +80,34 @@ Namespace DirectShowLib
 
         Private Function Run() As Integer Implements IMediaControl.Run
             Running = True
+            FrameTimer.Enabled = Renderer IsNot Nothing AndAlso Renderer.Pins(0).Peer IsNot Nothing
             Return 0
         End Function
 
         Private Function StopWhenReady() As Integer Implements IMediaControl.StopWhenReady
             Running = False
+            FrameTimer.Enabled = False
             Return 0
         End Function
 
         Private Function put_Visible(Visible As OABool) As Integer Implements IVideoWindow.put_Visible
-            Return E_NOTIMPL
+            Window.Visible = Visible <> OABool.False
+            Return 0
         End Function
 
         Private Function put_Owner(Owner As IntPtr) As Integer Implements IVideoWindow.put_Owner
-            Return E_NOTIMPL
+            Window.Parent = System.Windows.Forms.Control.FromHandle(Owner)
+            Return 0
         End Function
 
+        ''' <summary>The window is always a child of its owner here.</summary>
         Private Function put_WindowStyle(Style As WindowStyle) As Integer Implements IVideoWindow.put_WindowStyle
-            Return E_NOTIMPL
+            Return 0
         End Function
 
         Private Function SetWindowPosition(Left As Integer, Top As Integer, Width As Integer, Height As Integer) As Integer Implements IVideoWindow.SetWindowPosition
-            Return E_NOTIMPL
+            Window.Bounds = New Rectangle(Left, Top, Width, Height)
+            Return 0
         End Function
     End Class
 
