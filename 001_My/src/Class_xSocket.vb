@@ -92,6 +92,8 @@ Public Class Class_xSocket
     '서버에 연결 요청 완료
     Private Sub ConnectComplete(ByVal ar As IAsyncResult)
         Try
+            '연결 실패는 여기서 예외가 되어 1 로 알린다
+            UserSocket.EndConnect(ar)
             IsConnect = True
 
             '데이터 수신
