@@ -1467,14 +1467,17 @@ Partial Public Class Form_Video
     End Sub
 
     ''' <summary>
-    ''' Saves the last remote frame as a JPEG named ".\Chat_" plus a 14-digit yyyyMMddHHmmss
-    ''' timestamp, appended to the receive folder path. It does nothing when there is no frame, and
-    ''' save errors are swallowed.
+    ''' Saves the last remote frame as a JPEG named "Chat_" plus a 14-digit yyyyMMddHHmmss
+    ''' timestamp in the receive folder, written through a file stream, which opens the path as the
+    ''' program's other files do. It does nothing when there is no frame, and save errors are
+    ''' swallowed.
     ''' </summary>
     Private Sub MainMenu_이미지저장_Click(sender As Object, e As System.EventArgs) Handles MainMenu_이미지저장.Click
         If Not BufferBitmap Is Nothing Then
             Try
-                BufferBitmap.Save(EnvironmentInfo.FileReceivePath + ".\Chat_" + Format(Now, "yyyyMMddHHmmss") + ".Jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                Using Stream As New IO.FileStream(EnvironmentInfo.FileReceivePath + "\Chat_" + Format(Now, "yyyyMMddHHmmss") + ".Jpg", IO.FileMode.Create)
+                    BufferBitmap.Save(Stream, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
             Catch
             End Try
         End If
