@@ -17,9 +17,6 @@ Partial Public Class Form_Video
                         Index = GetNextFreeWaveOutHeaderIndex()
 
                         If Index >= 0 Then
-                            If Me.GCWaveOutHandleBuffers(Index).IsAllocated Then
-                                Me.GCWaveOutHandleBuffers(Index).Free()
-                            End If
                             Me.GCWaveOutHandleBuffers(Index) = GCHandle.Alloc(Data, GCHandleType.Pinned)
 
                             WaveOutHeaders(Index).lpData = Me.GCWaveOutHandleBuffers(Index).AddrOfPinnedObject
