@@ -129,7 +129,7 @@ Partial Public Class Form_Setting
         '//링크 목록 보여주기
         If MyInfo.LoginFlag = True Then
 
-            TempLinkList = LinkList
+            TempLinkList = New System.ComponentModel.BindingList(Of LinkInfoType)(LinkList.ToList)
             Me.DataGridView1.DataSource = TempLinkList
 
             Me.Button2.Enabled = True
@@ -143,6 +143,19 @@ Partial Public Class Form_Setting
         End If
     End Sub
 
+
+    '설정창 닫기
+    Private Sub EnvironmentSetting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ReduceMemory()
+        Me.Dispose()
+    End Sub
+
+    'ESC 키 누를시 닫기
+    Private Sub EnvironmentSetting_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            Me.Close()
+        End If
+    End Sub
 
     '확인 클릭
     Private Sub Ok_Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ok_Button1.Click, Ok_Button2.Click, Ok_Button3.Click, Ok_Button4.Click, Ok_Button5.Click, Ok_Button6.Click
