@@ -155,7 +155,7 @@ Public Module Messenger
 
     ' Starts "Core Messenger.exe" as another process with its own HOME (its own Mono registry,
     ' seeded with these values) and its own TMPDIR (its own single-instance pipe).
-    Public Function StartChild(ByVal Values As Dictionary(Of String, String), Optional ByVal Home As String = "") As Process
+    Public Function StartChild(ByVal Values As Dictionary(Of String, String), Optional ByVal Home As String = "", Optional ByVal Arguments As String = "") As Process
         If Home = "" Then Home = Path.Combine(Path.GetTempPath(), "child" & Guid.NewGuid.ToString("N"))
         Dim KeyFolder As String = Path.Combine(Home, ".mono/registry/CurrentUser/software/soltato/core messenger")
         Directory.CreateDirectory(KeyFolder)
@@ -165,7 +165,7 @@ Public Module Messenger
         Next
         File.WriteAllText(Path.Combine(KeyFolder, "values.xml"), Xml.Append("</values>").ToString)
 
-        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(TestFolder, "Core Messenger.exe") & """")
+        Dim Info As New ProcessStartInfo("mono", """" & Path.Combine(TestFolder, "Core Messenger.exe") & """ " & Arguments)
         Info.UseShellExecute = False
         Info.WorkingDirectory = TestFolder
         Info.EnvironmentVariables("HOME") = Home

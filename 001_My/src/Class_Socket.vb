@@ -119,6 +119,7 @@ Public Class Class_Socket
     '서버에 연결 요청 완료
     Private Sub ConnectComplete(ByVal ar As IAsyncResult)
         Try
+            UserSocket.EndConnect(ar)
             LocalEP = UserSocket.LocalEndPoint
 
             '데이터 수신

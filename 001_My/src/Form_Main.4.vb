@@ -66,7 +66,7 @@ Partial Public Class Form_Main
             ' 기존그룹에서 이동할 사용자를 삭제하고
             MyNode.Remove()
             ' 대상그룹에 추가
-            PrivateTreeNodeList.Remove(MyInfo.LoginID)
+            PrivateTreeNodeList.Remove(MyNode)
             PrivateTreeNodeList.Add(NewNode)
             SourceInfo = CType(UserNode.Tag, UserInfoType)
             MoveInfo = CType(NewNode.Tag, UserInfoType)

@@ -155,7 +155,7 @@ Partial Public Class Form_Main
 
                             If UpdateMessengerVersion > MessengerVersion And UpdateFlag = True Then
 
-                                Process.Start(Application.StartupPath & "." & "\" & "Core Messenger Update.exe", Chr(34) & "Update:" & Replace(UpdateClientVersion, Chr(34), "") & Chr(34))
+                                Process.Start((Application.StartupPath & "\" & "Core Messenger Update.exe").Replace("\", IO.Path.DirectorySeparatorChar), Chr(34) & "Update:" & Replace(UpdateClientVersion, Chr(34), "") & Chr(34))
 
                                 Application.Exit()
 

@@ -334,7 +334,7 @@ Partial Public Class Form_Main
                             ' children of a group node, so Parent is a group node here.
                             TempPUserInfo = TmpNode2.Tag
                             If TempPUserInfo.LoginID = "G" + Temp(0).ToString Then
-                                PrivateTree.Nodes.Remove(TmpNode)
+                                TmpNode.Remove()
                                 PrivateTreeNodeList.Remove(TmpNode)
                                 Exit For
                             End If

@@ -443,6 +443,7 @@ Module Module_Main
             Try
                 KeyState = GetAsyncKeyState(KeyIndex)
             Catch ex As Exception
+                Return False
             End Try
             If KeyState = -32767 Then
                 Return True

@@ -23,7 +23,7 @@ Module Module_Sound
         Dim bytRetVal As Integer
         WavOutCaps = New WAVEOUTCAPS
         Dim WavOutNum As Integer
-        WavOutNum = waveOutGetNumDevs()
+        Try : WavOutNum = waveOutGetNumDevs() : Catch : End Try
         For lngX = 0 To WavOutNum - 1
             ' The size argument must be the marshaled size of WAVEOUTCAPS, since it tells winmm
             ' how many bytes it may fill.
