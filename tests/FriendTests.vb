@@ -229,6 +229,7 @@ Public Class FriendTests
     ' friend twice in one group; links come back as type/name/url triples.
     <Fact>
     Public Sub Server_RefusesDuplicatesAndNonEmptyGroups()
+        Messenger.Start()
         Dim Choi As New Peer("choi")
 
         Choi.Send("AI가족")

@@ -134,6 +134,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub AutoLogin_LogsInAtTheStart()
+        Messenger.Start()
         Dim Park As New Peer("park")
 
         Dim Home As String = Path.Combine(Path.GetTempPath(), "auto" & Guid.NewGuid.ToString("N"))
@@ -419,6 +420,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ReceiveFolder_IsCreatedAndOpened()
+        Messenger.Start()
         Dim Folder As String = UI(Function() EnvironmentInfo.FileReceivePath).Replace("\", "/")
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
 
@@ -437,11 +439,11 @@ Public Class MainWindowTests
         Next
     End Sub
 
-    ' Whether a process runs whose command line holds this text.
-    Private Shared Function Running(ByVal CommandLine As String) As Boolean
+    ' Whether a process runs under this HOME whose command line holds this text.
+    Private Shared Function RunningUnder(ByVal Home As String, ByVal CommandLine As String) As Boolean
         For Each Folder As String In Directory.GetDirectories("/proc")
             Try
-                If File.ReadAllText(Folder & "/cmdline").Contains(CommandLine) Then Return True
+                If File.ReadAllText(Folder & "/environ").Contains("HOME=" & Home & Chr(0)) AndAlso File.ReadAllText(Folder & "/cmdline").Contains(CommandLine) Then Return True
             Catch
             End Try
         Next
@@ -455,33 +457,26 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub Update_NewerVersion_StartsTheUpdaterAndExits()
+    Public Sub Update_NewerVersion_StartsTheUpdaterWhichRestartsTheClientWithNoUpdate()
+        Messenger.Start()
         Dim Home As String = Path.Combine(Path.GetTempPath(), "update" & Guid.NewGuid.ToString("N"))
+        Dim Park As New Peer("park")
         Dim Version As String = Server.LatestVersion
         Server.LatestVersion = "9.0.0.0"
         Try
             Dim Child As Process = StartChild(ChildValues("choi"), Home)
 
+            Park.WaitFrame("AE", Function(F) F(2) = "choi" And F(3) = "1", 60)
             Assert.True(Child.WaitForExit(60000))
-            WaitFor(Function() Running("Core Messenger Update.exe" & Chr(0) & "Update:9.0.0.0"))
-        Finally
-            Server.LatestVersion = Version
-            KillUnder(Home)
-        End Try
-    End Sub
+            Park.WaitFrame("AE", Function(F) F(2) = "choi" And F(3) = "0")
 
-    <Fact>
-    Public Sub Update_NoUpdateArgument_StaysLoggedIn()
-        Dim Home As String = Path.Combine(Path.GetTempPath(), "noupdate" & Guid.NewGuid.ToString("N"))
-        Dim Park As New Peer("park")
-        Dim Version As String = Server.LatestVersion
-        Server.LatestVersion = "9.0.0.0"
-        Try
-            Dim Child As Process = StartChild(ChildValues("choi"), Home, "NoUpdate")
-
+            ' The updater starts the client again with NoUpdate: it logs in and stays.
             Park.WaitFrame("AE", Function(F) F(2) = "choi" And F(3) = "1", 60)
             Thread.Sleep(3000)
-            Assert.False(Child.HasExited)
+            Assert.True(RunningUnder(Home, "Core Messenger.exe" & Chr(0) & "NoUpdate"))
+            SyncLock Park.Frames
+                Assert.Null(Park.Frames.Find(Function(F) F(0) = "AE" AndAlso F(2) = "choi" AndAlso F(3) = "0"))
+            End SyncLock
         Finally
             Server.LatestVersion = Version
             KillUnder(Home)
@@ -491,6 +486,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Exit_FromTheMenu_EndsTheProgram()
+        Messenger.Start()
         Dim Home As String = Path.Combine(Path.GetTempPath(), "exit" & Guid.NewGuid.ToString("N"))
         Dim Values As Dictionary(Of String, String) = ChildValues("choi")
         Values("MessengerMainLeft") = "700"
@@ -517,6 +513,7 @@ Public Class MainWindowTests
     ' a dropped connection goes offline; the password changes only with the right old one.
     <Fact>
     Public Sub Server_BroadcastsStatesAndDrops()
+        Messenger.Start()
         Dim Lee As New Peer("lee")
         Dim Park As New Peer("park")
 
@@ -533,6 +530,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub Server_RefusesAPasswordChangeWithTheWrongOldOne()
+        Messenger.Start()
         Dim Choi As New Peer("choi")
 
         Choi.Send("CC" & MD5Encode("0000") & Chr(3) & MD5Encode("5678"))

@@ -10,10 +10,11 @@ Module Module_Update
     End Sub
 
     ' Mono names a managed program's process after the runtime, so on Linux the program is read
-    ' from /proc/<id>/cmdline (empty once the messenger has ended, even before it is reaped).
+    ' from /proc/<id>/cmdline (empty once the messenger has ended, even before it is reaped); only
+    ' the messenger of this user (the same HOME) is waited for, not other users' on the machine.
     Private Function IsMessenger(ByVal Candidate As Process) As Boolean
         Try
-            Return Candidate.ProcessName = "Core Messenger" OrElse IO.File.ReadAllText("/proc/" & Candidate.Id & "/cmdline").Contains("Core Messenger.exe" & Chr(0))
+            Return Candidate.ProcessName = "Core Messenger" OrElse IO.File.ReadAllText("/proc/" & Candidate.Id & "/cmdline").Contains("Core Messenger.exe" & Chr(0)) AndAlso (Chr(0) & IO.File.ReadAllText("/proc/" & Candidate.Id & "/environ")).Contains(Chr(0) & "HOME=" & Environment.GetEnvironmentVariable("HOME") & Chr(0))
         Catch
             Return False
         End Try
