@@ -45,10 +45,8 @@ Public Class StartTests
         If Directory.Exists(ReportFolder) Then Directory.Delete(ReportFolder, True)
 
         Dim Child As Process = StartChild(New Dictionary(Of String, String) From {{"MessengerMainLeft", "x"}})
-        WaitFor(Function() Directory.GetFiles(ReportFolder, "exc.*.Txt").Length > 0, 60)
+        Assert.True(WaitFor(Function() File.ReadAllText(Directory.GetFiles(ReportFolder, "exc.*.Txt")(0)).Contains("InvalidCastException"), 60))
         Child.Kill()
-
-        Assert.Contains("InvalidCastException", File.ReadAllText(Directory.GetFiles(ReportFolder)(0)))
     End Sub
 
     <Fact>

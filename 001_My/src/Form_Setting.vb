@@ -147,8 +147,14 @@ Partial Public Class Form_Setting
     '설정창 닫기
     Private Sub EnvironmentSetting_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ReduceMemory()
-        Me.Dispose()
     End Sub
+
+    ' The window is disposed once its modal loop is over: Mono's loop never ends when the window
+    ' is disposed inside it while a message box (a server reply) opens in that same loop.
+    Public Shadows Function ShowDialog(ByVal Owner As IWin32Window) As DialogResult
+        ShowDialog = MyBase.ShowDialog(Owner)
+        Me.Dispose()
+    End Function
 
     'ESC 키 누를시 닫기
     Private Sub EnvironmentSetting_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
