@@ -124,15 +124,15 @@ Partial Public Class Form_Dialog
                 Exit Sub
             End If
 
-            ' File lists are checked before strings; both get Copy so the cursor shows a drop is
-            ' accepted, matching what DragDrop handles.
+            ' File lists are checked before strings; files get Copy, and users dragged from the
+            ' main window's trees get Move, the only effect those drags allow.
             If e.Data.GetDataPresent(DataFormats.FileDrop) Then
                 e.Effect = DragDropEffects.Copy
 
                 Exit Sub
             End If
             If e.Data.GetDataPresent("System.String") Then
-                e.Effect = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Move
 
                 Exit Sub
             End If

@@ -583,7 +583,7 @@ Partial Public Class Form_Dialog
                                 RichTextBox.SelectionIndent = 19
 
                                 RichTextBox.InsertImage(Resource_Messenger.대화창_첨부파일)
-                                RichTextBox.AppendText(" " & Mid(.FileName, InStrRev(.FileName, "\") + 1) & " (" & Format(.FileSize / 1024, "#,##0.0") & "KB)" & vbNewLine)
+                                RichTextBox.AppendText(" " & Path.GetFileName(.FileName) & " (" & Format(.FileSize / 1024, "#,##0.0") & "KB)" & vbNewLine)
 
                                 .EventIndex = RichTextBox.TextLength
 
@@ -641,10 +641,10 @@ Partial Public Class Form_Dialog
 
                                 Next
 
-                                ' Only the file name after the last backslash goes on the wire,
+                                ' Only the file name, without its folder, goes on the wire,
                                 ' followed by size and handle, each ending with Chr(3), for
                                 ' example report.pdf␃2048␃5␃.
-                                DisplayMessage = DisplayMessage & Mid(.FileName, InStrRev(.FileName, "\") + 1) & Chr(3) & .FileSize & Chr(3) & .FileHandle & Chr(3)
+                                DisplayMessage = DisplayMessage & Path.GetFileName(.FileName) & Chr(3) & .FileSize & Chr(3) & .FileHandle & Chr(3)
 
                                 ' Despite its name, HasError becomes True here when a slot was
                                 ' claimed. The check below shows the transfer-buffer-full notice
@@ -670,7 +670,7 @@ Partial Public Class Form_Dialog
                         RichTextBox.InsertImage(Resource_Messenger.대화창_첨부파일)
                         ' The notice uses the size and path captured before the slot search,
                         ' because no slot entry exists for this file.
-                        RichTextBox.AppendText(" " & Mid(TempString, InStrRev(TempString, "\") + 1) & " (" & Format(TempLong / 1024, "#,##0.0") & "KB)" & vbNewLine)
+                        RichTextBox.AppendText(" " & Path.GetFileName(TempString) & " (" & Format(TempLong / 1024, "#,##0.0") & "KB)" & vbNewLine)
                         RichTextBox.AppendText("전송 버퍼 초과로 파일 전송을 할 수 없습니다." & vbNewLine)
 
                     Else

@@ -37,7 +37,7 @@ Partial Public Class Form_Dialog
             If e.Data.GetDataPresent(DataFormats.FileDrop) = True Then
                 e.Effect = DragDropEffects.Copy
             ElseIf e.Data.GetDataPresent(DataFormats.StringFormat) = True Then
-                e.Effect = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Move
             Else
                 e.Effect = DragDropEffects.None
             End If

@@ -134,7 +134,7 @@ Partial Public Class Form_Dialog
 
                 '파일 경로 변수
                 FilePath = EnvironmentInfo.FileReceivePath & _
-                    ".\" & Path.GetFileName(Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).FileName)
+                    "\" & Path.GetFileName(Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).FileName)
 
                 '파일 경로가 있으면
                 If My.Computer.FileSystem.FileExists(FilePath) Then

@@ -167,6 +167,7 @@ Partial Class Form_Dialog
         Me.TextBox.BackColor = System.Drawing.Color.White
         Me.TextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.TextBox.ContextMenuStrip = Me.MiniPopupMenu
+        Me.TextBox.AllowDrop = True
         Me.TextBox.EnableAutoDragDrop = True
         Me.TextBox.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TextBox.ForeColor = System.Drawing.Color.Black
@@ -246,9 +247,9 @@ Partial Class Form_Dialog
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DialogLabel.BackColor = System.Drawing.Color.Transparent
         Me.DialogLabel.ForeColor = System.Drawing.Color.Black
-        Me.DialogLabel.Location = New System.Drawing.Point(24, 7)
+        Me.DialogLabel.Location = New System.Drawing.Point(24, 5)
         Me.DialogLabel.Name = "DialogLabel"
-        Me.DialogLabel.Size = New System.Drawing.Size(348, 12)
+        Me.DialogLabel.Size = New System.Drawing.Size(348, 15)
         Me.DialogLabel.TabIndex = 56
         '
         'InfoLabel
@@ -257,9 +258,9 @@ Partial Class Form_Dialog
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.InfoLabel.BackColor = System.Drawing.Color.Transparent
         Me.InfoLabel.ForeColor = System.Drawing.Color.Black
-        Me.InfoLabel.Location = New System.Drawing.Point(26, 8)
+        Me.InfoLabel.Location = New System.Drawing.Point(26, 5)
         Me.InfoLabel.Name = "InfoLabel"
-        Me.InfoLabel.Size = New System.Drawing.Size(327, 12)
+        Me.InfoLabel.Size = New System.Drawing.Size(327, 15)
         Me.InfoLabel.TabIndex = 58
         '
         'DialogTitle
@@ -585,6 +586,7 @@ Partial Class Form_Dialog
         Me.RichTextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.RichTextBox.ContextMenuStrip = Me.PopupMenu
         Me.RichTextBox.DetectUrls = False
+        Me.RichTextBox.AllowDrop = True
         Me.RichTextBox.EnableAutoDragDrop = True
         Me.RichTextBox.ForeColor = System.Drawing.Color.Black
         Me.RichTextBox.ImeMode = System.Windows.Forms.ImeMode.Hangul
@@ -930,9 +932,9 @@ Partial Class Form_Dialog
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label_Title.BackColor = System.Drawing.Color.Transparent
         Me.Label_Title.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
-        Me.Label_Title.Location = New System.Drawing.Point(26, 7)
+        Me.Label_Title.Location = New System.Drawing.Point(26, 5)
         Me.Label_Title.Name = "Label_Title"
-        Me.Label_Title.Size = New System.Drawing.Size(286, 12)
+        Me.Label_Title.Size = New System.Drawing.Size(286, 15)
         Me.Label_Title.TabIndex = 95
         Me.Label_Title.Text = "대화창"
         '

@@ -66,9 +66,10 @@ Module Module_Enum
         NAME = 2
     End Enum
 
+    '받을 파일 (Form_Dialog.FileGetInfoList().Mode): 제안 1, 받기를 눌러 첫 조각을 기다림 2, 받는 중 3
     Public Enum FileGetMode
-        FileWaitOK = 1
-        FileDownload = 2
+        FileWaitOK = 2
+        FileDownload = 3
     End Enum
 
     '다중 대화방 (Form_Dialog.DialogType)

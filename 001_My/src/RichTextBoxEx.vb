@@ -192,19 +192,121 @@ As Integer
         Me.SelectionLength = Text.Length + HyperLink.Length + 1
         Me.SelectionFont = Font
 
+        Dim Rest As Integer = Math.Max(0, Me.Text.Length - Position - (Text.Length + HyperLink.Length + 1))
+
         ' In RTF, \v starts hidden text and \v0 ends it, so only Text is displayed while the
         ' Chr(1) marker and HyperLink stay in the text stream.
-        Me.SelectedRtf = "{\rtf1\ansicpg949 " + Text + "\v " + Chr(1) + HyperLink + "\v0" + "}"
+        If PlainLinks = False Then Me.SelectedRtf = "{\rtf1\ansicpg949 " + Text + "\v " + Chr(1) + HyperLink + "\v0" + "}"
+
+        ' Mono's RTF reader keeps no hidden text (and no Korean): there the link goes in as plain
+        ' text, shown in blue with its Chr(1) tag in the back colour, and OnMouseUp raises LinkClicked.
+        If Mid(Me.Text, Position + 1, Text.Length + 1) <> Text + Chr(1) Then
+            PlainLinks = True
+            Me.Select(Position, Me.Text.Length - Rest - Position)
+            Me.SelectedText = Text + Chr(1) + HyperLink
+            Me.Select(Position, Text.Length + HyperLink.Length + 1)
+            Me.SelectionFont = Font
+            Me.SelectionColor = Color.Blue
+            Me.Select(Position + Text.Length, HyperLink.Length + 1)
+            Me.SelectionColor = Me.BackColor
+        End If
 
         ' Reselects the inserted span by computed length, so this length formula must match
         ' exactly what the RTF above inserts.
         Me.Select(Position, Text.Length + HyperLink.Length + 1)
-        SetSelectionStyle(&H20, &H20)
+        If PlainLinks = False Then SetSelectionStyle(&H20, &H20)
 
         ' Leaves an empty selection just after the inserted span.
         Me.Select(Position + Text.Length + HyperLink.Length + 1, 0)
+        If PlainLinks Then Me.SelectionColor = Me.ForeColor
     End Sub
 
+
+    Private PlainLinks As Boolean
+
+    ''' <summary>
+    ''' Where links went in as plain text (see InsertLink), a click on a link's shown text raises
+    ''' LinkClicked with that text, Chr(1) and its tag, as RichEdit does for a hidden-tag link. The
+    ''' shown text is "(...)" or, for a tag "F" + URL, the URL itself; the tag ends at a blank.
+    ''' </summary>
+    Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+        MyBase.OnMouseUp(e)
+        If PlainLinks = False Or e.Button <> MouseButtons.Left Then Exit Sub
+
+        Dim Index As Integer = Me.GetCharIndexFromPosition(e.Location)
+        Dim Mark As Integer = Me.Text.IndexOf(Chr(1), Index)
+        If Mark < 1 Then Exit Sub
+        Dim LinkEnd As Integer = Me.Text.IndexOfAny(New Char() {" "c, Chr(13), Chr(10)}, Mark)
+        If LinkEnd < 0 Then LinkEnd = Me.Text.Length
+        Dim LinkStart As Integer = Me.Text.LastIndexOf("("c, Mark)
+        If Mid(Me.Text, Mark + 2, 1) = "F" Then LinkStart = Mark - (LinkEnd - Mark - 2)
+        If LinkStart >= 0 And Index >= LinkStart Then OnLinkClicked(New LinkClickedEventArgs(Me.Text.Substring(LinkStart, LinkEnd - LinkStart)))
+    End Sub
+
+    ''' <summary>
+    ''' Where links are plain text (Mono), replacing a selection that ends where a run of format
+    ''' ends garbles the format of the text after it, and the new text takes the format of the old
+    ''' last character. There the next character is replaced along with it, and the new text takes
+    ''' the font and colour of the old first character, as RichEdit gives it.
+    ''' </summary>
+    Public Shadows Property SelectedText As String
+        Get
+            Return MyBase.SelectedText
+        End Get
+        Set(ByVal Value As String)
+            If PlainLinks = False Or Me.SelectionLength = 0 Then MyBase.SelectedText = Value : Exit Property
+
+            Dim Start As Integer = Me.SelectionStart
+            Dim Length As Integer = Me.SelectionLength
+            Dim NextText As String = Mid(Me.Text, Start + Length + 1, 1)
+            Me.Select(Start, 1)
+            Dim FirstFont As Font = MyBase.SelectionFont
+            Dim FirstColor As Color = MyBase.SelectionColor
+            Me.Select(Start, Length + NextText.Length)
+            MyBase.SelectedText = Value + NextText
+            Me.Select(Start, Value.Length)
+            If FirstFont IsNot Nothing Then MyBase.SelectionFont = FirstFont
+            MyBase.SelectionColor = FirstColor
+            Me.Select(Start + Value.Length, 0)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' RichEdit takes a colour without its alpha; Mono draws the alpha, so a colour such as
+    ''' Color.FromArgb(0) (FontColor's default) would not show. The colour is set opaque.
+    ''' </summary>
+    Public Shadows Property SelectionColor As Color
+        Get
+            Return MyBase.SelectionColor
+        End Get
+        Set(ByVal Value As Color)
+            MyBase.SelectionColor = Color.FromArgb(255, Value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Mono's RTF writer puts a character above 255 as \' with four hex digits, which no RTF reader
+    ''' takes back (Korean comes back garbled); such a character is written as \uN? instead when
+    ''' the text is saved.
+    ''' </summary>
+    Private Function ReadableRtf(ByVal Rtf As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(Rtf, "\\'([0-9A-F]{4})", Function(Found) "\u" & Convert.ToInt16(Found.Groups(1).Value, 16) & "?")
+    End Function
+
+    Public Shadows Sub SaveFile(ByVal Data As IO.Stream, ByVal FileType As RichTextBoxStreamType)
+        If FileType <> RichTextBoxStreamType.RichText Then MyBase.SaveFile(Data, FileType) : Exit Sub
+
+        Dim Bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(ReadableRtf(Me.Rtf))
+        Data.Write(Bytes, 0, Bytes.Length)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's Copy puts the selection on the clipboard as RTF as well, which garbles Korean (see
+    ''' ReadableRtf) and adds a line end; the selection is copied as text.
+    ''' </summary>
+    Public Shadows Sub Copy()
+        If Me.SelectionLength > 0 Then Clipboard.SetText(Me.SelectedText)
+    End Sub
 
     ''' <summary>
     ''' Applies Mask and Effect to the control through EM_SETCHARFORMAT: the struct is copied to
@@ -353,7 +455,7 @@ As Integer
 
         ''' <summary>
         ''' Embeds the managed control as an OLE object at Position. The CLSID is derived from the
-        ''' control's type, and every failure is swallowed, so the caller gets no sign of it.
+        ''' control's type; on any failure the control is laid over the text box instead.
         ''' </summary>
         Public Sub InsertControl(ByVal Control As Control, ByVal Position As Integer)
             If Control Is Nothing Then Exit Sub
@@ -394,7 +496,15 @@ As Integer
                 Marshal.ReleaseComObject(lpLockBytes)
                 Marshal.ReleaseComObject(ClientSite)
                 Marshal.ReleaseComObject(Storage)
-            Catch : End Try
+            Catch
+                ' Without RichEdit OLE (Mono) the control stays with its parent and is laid over the
+                ' text box, at the right end of the line that holds Position.
+                If Control.Parent Is Nothing Then Exit Try
+                Dim Place As Point = _RichEdit.GetPositionFromCharIndex(Position)
+                Place.X = _RichEdit.ClientSize.Width - Control.Width - 4
+                Control.Location = Control.Parent.PointToClient(_RichEdit.PointToScreen(Place))
+                Control.BringToFront()
+            End Try
         End Sub
 
 
