@@ -183,14 +183,15 @@ Public Class Peer
     Public Frames As New List(Of String())
     Private Client As Net.Sockets.TcpClient
 
-    Public Sub New(ByVal UserID As String, Optional ByVal Password As String = "1234")
+    ' LinkPort: the port handed out for the peer link (a test's own listener), else this connection's.
+    Public Sub New(ByVal UserID As String, Optional ByVal Password As String = "1234", Optional ByVal LinkPort As Integer = 0)
         Me.UserID = UserID
         Client = New Net.Sockets.TcpClient("127.0.0.1", Messenger.Server.PortNo)
         Dim Reader As New Thread(AddressOf ReceiveProcess)
         Reader.IsBackground = True
         Reader.Start()
         Dim Local As Net.IPEndPoint = Client.Client.LocalEndPoint
-        Send("AB" & UserID & Chr(2) & MD5Encode(Password) & Chr(2) & Local.Address.ToString & Chr(2) & Local.Port)
+        Send("AB" & UserID & Chr(2) & MD5Encode(Password) & Chr(2) & Local.Address.ToString & Chr(2) & IIf(LinkPort > 0, LinkPort, Local.Port))
         WaitFrame("AB")
     End Sub
 
