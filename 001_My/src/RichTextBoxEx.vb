@@ -246,8 +246,8 @@ As Integer
     ''' <summary>
     ''' Where links are plain text (Mono), replacing a selection that ends where a run of format
     ''' ends garbles the format of the text after it, and the new text takes the format of the old
-    ''' last character. There the next character is replaced along with it, and the new text takes
-    ''' the font and colour of the old first character, as RichEdit gives it.
+    ''' last character. There the next character is replaced along with it (and keeps its format),
+    ''' and the new text takes the font and colour of the old first character, as RichEdit gives it.
     ''' </summary>
     Public Shadows Property SelectedText As String
         Get
@@ -259,11 +259,17 @@ As Integer
             Dim Start As Integer = Me.SelectionStart
             Dim Length As Integer = Me.SelectionLength
             Dim NextText As String = Mid(Me.Text, Start + Length + 1, 1)
+            Me.Select(Start + Length, NextText.Length)
+            Dim NextFont As Font = MyBase.SelectionFont
+            Dim NextColor As Color = MyBase.SelectionColor
             Me.Select(Start, 1)
             Dim FirstFont As Font = MyBase.SelectionFont
             Dim FirstColor As Color = MyBase.SelectionColor
             Me.Select(Start, Length + NextText.Length)
             MyBase.SelectedText = Value + NextText
+            Me.Select(Start + Value.Length, NextText.Length)
+            If NextFont IsNot Nothing Then MyBase.SelectionFont = NextFont
+            MyBase.SelectionColor = NextColor
             Me.Select(Start, Value.Length)
             If FirstFont IsNot Nothing Then MyBase.SelectionFont = FirstFont
             MyBase.SelectionColor = FirstColor
