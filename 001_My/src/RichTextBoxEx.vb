@@ -222,6 +222,7 @@ As Integer
     End Sub
 
 
+    ' True once a link went in as plain text (a text box that keeps no hidden text, as under Mono).
     Private PlainLinks As Boolean
 
     ''' <summary>
@@ -291,26 +292,24 @@ As Integer
     End Property
 
     ''' <summary>
-    ''' Mono's RTF writer puts a character above 255 as \' with four hex digits, which no RTF reader
-    ''' takes back (Korean comes back garbled); such a character is written as \uN? instead when
-    ''' the text is saved.
+    ''' Mono's RTF writer (its generator is named in the RTF) puts a character above 255 as \' with
+    ''' four hex digits, which no RTF reader takes back (Korean comes back garbled); there such a
+    ''' character is saved as \uN? instead.
     ''' </summary>
-    Private Function ReadableRtf(ByVal Rtf As String) As String
-        Return System.Text.RegularExpressions.Regex.Replace(Rtf, "\\'([0-9A-F]{4})", Function(Found) "\u" & Convert.ToInt16(Found.Groups(1).Value, 16) & "?")
-    End Function
-
     Public Shadows Sub SaveFile(ByVal Data As IO.Stream, ByVal FileType As RichTextBoxStreamType)
-        If FileType <> RichTextBoxStreamType.RichText Then MyBase.SaveFile(Data, FileType) : Exit Sub
+        If FileType <> RichTextBoxStreamType.RichText Or InStr(Me.Rtf, "Mono RichTextBox") = 0 Then MyBase.SaveFile(Data, FileType) : Exit Sub
 
-        Dim Bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(ReadableRtf(Me.Rtf))
+        Dim Rtf As String = System.Text.RegularExpressions.Regex.Replace(Me.Rtf, "\\'([0-9A-F]{4})", Function(Found) "\u" & Convert.ToInt16(Found.Groups(1).Value, 16) & "?")
+        Dim Bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(Rtf)
         Data.Write(Bytes, 0, Bytes.Length)
     End Sub
 
     ''' <summary>
     ''' Mono's Copy puts the selection on the clipboard as RTF as well, which garbles Korean (see
-    ''' ReadableRtf) and adds a line end; the selection is copied as text.
+    ''' SaveFile) and adds a line end; there the selection is copied as text.
     ''' </summary>
     Public Shadows Sub Copy()
+        If InStr(Me.Rtf, "Mono RichTextBox") = 0 Then MyBase.Copy() : Exit Sub
         If Me.SelectionLength > 0 Then Clipboard.SetText(Me.SelectedText)
     End Sub
 
