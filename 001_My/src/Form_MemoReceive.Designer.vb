@@ -306,7 +306,7 @@ Partial Class Form_MemoReceive
         Me.LinkLabel6.LinkColor = System.Drawing.Color.Black
         Me.LinkLabel6.Location = New System.Drawing.Point(196, 245)
         Me.LinkLabel6.Name = "LinkLabel6"
-        Me.LinkLabel6.Size = New System.Drawing.Size(100, 13)
+        Me.LinkLabel6.Size = New System.Drawing.Size(100, 16)
         Me.LinkLabel6.TabIndex = 108
         Me.LinkLabel6.TabStop = True
         Me.LinkLabel6.Text = "첨부파일 다운로드"

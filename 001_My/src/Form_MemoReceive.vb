@@ -261,8 +261,8 @@ Public Class Form_MemoReceive
 
                 FilePath = GetReceiveFilePath(MemoFileList(MemoFileIndex).FileName)
 
-                ' The extension test looks at FileName, because FilePath always contains the dot
-                ' of the .\ inserted by GetReceiveFilePath. A taken name gets a timestamp before
+                ' The extension test looks at FileName, because the receive folder in FilePath
+                ' may contain a dot of its own. A taken name gets a timestamp before
                 ' its extension, so report.txt becomes report (yyyyMMddHHmmss).txt; a name without
                 ' a dot gets the stamp at the end.
                 If My.Computer.FileSystem.FileExists(FilePath) = True Then
@@ -306,10 +306,10 @@ Public Class Form_MemoReceive
 
     ''' <summary>
     ''' Keeps only the file-name part of the server-supplied name, so any directory in it is
-    ''' dropped. The name is then joined to the receive folder with .\ between them.
+    ''' dropped. The name is then joined to the receive folder.
     ''' </summary>
     Private Function GetReceiveFilePath(ByVal FileName As String) As String
-        Return EnvironmentInfo.FileReceivePath & ".\" & System.IO.Path.GetFileName(FileName)
+        Return System.IO.Path.Combine(EnvironmentInfo.FileReceivePath, System.IO.Path.GetFileName(FileName))
     End Function
 
     ''' <summary>
@@ -386,7 +386,7 @@ Public Class Form_MemoReceive
             .RichTextBox.Font = RichTextBox.Font
             .RichTextBox.ForeColor = RichTextBox.ForeColor
             ' Copying Rtf keeps the memo's formatting, not just its plain text.
-            .RichTextBox.Rtf = RichTextBox.Rtf
+            .RichTextBox.Rtf = GetRtf(RichTextBox)
             .ToolTip1.SetToolTip(.ListView, "")
 
             .ReadOnlyFlag = True

@@ -15,10 +15,10 @@ Public Class Form_MemoSend
     ''' </summary>
     Private MemoFont As Font = New Font("굴림", 9.0!)
     ''' <summary>
-    ''' Stays at its default value until a colour is picked in the font dialog; its ToArgb value is
-    ''' sent with the note.
+    ''' Stays opaque black until a colour is picked in the font dialog; its ToArgb value is sent
+    ''' with the note (an empty colour would send 0, which draws as transparent under Mono).
     ''' </summary>
-    Private MemoColor As Color
+    Private MemoColor As Color = Color.Black
     ''' <summary>
     ''' Holds attachments at indexes 1 to n; index 0 is never filled because the array is sized to
     ''' the item count.
@@ -82,9 +82,9 @@ Public Class Form_MemoSend
         ' name. With three files and the second in flight, two messages go out; after a finished
         ' upload, or when nothing was sent, the index is 0 and nothing is sent.
         For i As Integer = 1 To MemoFileIndex
-            ' Mid from InStrRev + 1 keeps the text after the last backslash: "C:\docs\a.txt" gives
-            ' "a.txt"; a name with no backslash is kept whole.
-            FileSendString = "BH2" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(i).FileName, InStrRev(MemoFileList(i).FileName, "\") + 1)
+            ' Mid from InStrRev + 1 keeps the text after the last path separator: "C:\docs\a.txt"
+            ' gives "a.txt" ("/home/a.txt" on Linux); a name with no separator is kept whole.
+            FileSendString = "BH2" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(i).FileName, InStrRev(MemoFileList(i).FileName, IO.Path.DirectorySeparatorChar) + 1)
             Form_Main.Socket.SendData(FileSendString)
             System.Windows.Forms.Application.DoEvents()
         Next
@@ -179,7 +179,7 @@ Public Class Form_MemoSend
 
             For i = 0 To Strings.Length - 1
                 If My.Computer.FileSystem.FileExists(Strings(i)) = True AndAlso My.Computer.FileSystem.GetFileInfo(Strings(i)).Length > 0 Then
-                    LI = ListView.Items.Add(Mid(Strings(i), InStrRev(Strings(i), "\") + 1), 0)
+                    LI = ListView.Items.Add(Mid(Strings(i), InStrRev(Strings(i), IO.Path.DirectorySeparatorChar) + 1), 0)
                     LI.Tag = Strings(i)
                 End If
             Next
@@ -259,12 +259,12 @@ Public Class Form_MemoSend
                 MemoFileIndex += 1
                 ' UBound equals the file count because slot 0 is unused.
                 If MemoFileIndex <= UBound(MemoFileList) Then
-                    Label_Info.Text = Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, "\") + 1)
+                    Label_Info.Text = Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, IO.Path.DirectorySeparatorChar) + 1)
                     Me.PictureBox_ClipboardProgress1.Left = 0
                     ' The overall bar uses (index + 1) / Length; with three files Length is 4, so
                     ' file 2 gives 3/4 * 80 - 80 = -20 and file 3 gives 0.
                     Me.PictureBox_ClipboardProgress2.Left = (((MemoFileIndex + 1) / MemoFileList.Length) * 80) - 80
-                    Buffer = "BH1" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, "\") + 1) & Chr(2) & MemoFileList(MemoFileIndex).FileSize.ToString
+                    Buffer = "BH1" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, IO.Path.DirectorySeparatorChar) + 1) & Chr(2) & MemoFileList(MemoFileIndex).FileSize.ToString
                     ' The stream opens with ReadWrite sharing, so a file another program holds
                     ' open for writing can still be read. It is opened before the header goes out,
                     ' so it is ready when the first reply arrives.
@@ -378,7 +378,7 @@ Public Class Form_MemoSend
                 ' Zero-length files are skipped, the same rule drag and drop uses; icon index 0 is
                 ' the attachment image.
                 If My.Computer.FileSystem.GetFileInfo(fdialogFileNames(i)).Length > 0 Then
-                    LI = Me.ListView.Items.Add(Mid(fdialogFileNames(i), InStrRev(fdialogFileNames(i), "\") + 1), 0)
+                    LI = Me.ListView.Items.Add(Mid(fdialogFileNames(i), InStrRev(fdialogFileNames(i), IO.Path.DirectorySeparatorChar) + 1), 0)
                     LI.Tag = fdialogFileNames(i)
                 End If
             Next
@@ -427,7 +427,7 @@ Public Class Form_MemoSend
         Subject = Mid(RichTextBox.Lines(0), 1, 100)
 
         ' The body is sent as RTF, so formatting inside the note is kept.
-        RichMessage = Trim(RichTextBox.Rtf)
+        RichMessage = Trim(GetRtf(RichTextBox))
 
         ' A forward sends one message with no uploads; RelayFileInfo fills the file field as
         ' given, and the last field is always "1" whatever ReceiveCheck shows.
@@ -493,10 +493,10 @@ Public Class Form_MemoSend
                 ' Lets the progress panel paint before file I/O begins.
                 Application.DoEvents()
 
-                Label_Info.Text = Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, "\") + 1)
+                Label_Info.Text = Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, IO.Path.DirectorySeparatorChar) + 1)
                 Me.PictureBox_ClipboardProgress1.Left = 0
                 Me.PictureBox_ClipboardProgress2.Left = (((MemoFileIndex + 1) / MemoFileList.Length) * 80) - 80
-                SendData = "BH1" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, "\") + 1) & Chr(2) & MemoFileList(MemoFileIndex).FileSize.ToString
+                SendData = "BH1" & Chr(2) & MemoGuID & Chr(2) & Mid(MemoFileList(MemoFileIndex).FileName, InStrRev(MemoFileList(MemoFileIndex).FileName, IO.Path.DirectorySeparatorChar) + 1) & Chr(2) & MemoFileList(MemoFileIndex).FileSize.ToString
                 MemoFileList(MemoFileIndex).FileStream = New System.IO.FileStream(MemoFileList(MemoFileIndex).FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                 Form_Main.Socket.SendData(SendData)
             Else

@@ -774,4 +774,16 @@ Module Module_Main
 
         Return 0
     End Function
+
+    ' Mono's RichTextBox writes a character above 255 as \' and its whole code in hex ("빨" as
+    ' \'BE68), which no reader takes back; such characters are written as \uN? here instead.
+    Public Function GetRtf(ByVal Box As RichTextBox) As String
+        Dim Rtf As String = Box.Rtf
+
+        For Each Character As Char In Box.Text.Distinct()
+            If AscW(Character) > 255 Then Rtf = Replace(Rtf, "\'" & Hex(AscW(Character)), "\u" & (AscW(Character) - If(AscW(Character) > 32767, 65536, 0)) & "?")
+        Next
+
+        Return Rtf
+    End Function
 End Module
