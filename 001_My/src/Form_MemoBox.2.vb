@@ -260,11 +260,19 @@ Partial Public Class Form_MemoBox
                         선택된열 = DataGridView2.SelectedRows
 
                         ' One delete message is sent per selected row; a failure on one row is
-                        ' swallowed and the loop goes on to the next.
+                        ' swallowed and the loop goes on to the next. Removing a bound row takes
+                        ' its note out of the list too; Mono's grid removes only the row, so the
+                        ' note then leaves the list without a second notice to the grid.
                         For Each 열 In 선택된열
                             Try
                                 전송data = "AX" & ReceiveMemoList.Item(열.Index).MemoID
+                                Dim 위치 As Integer = 열.Index
                                 DataGridView2.Rows.Remove(열)
+                                If ReceiveMemoList.Count > DataGridView2.Rows.Count Then
+                                    ReceiveMemoList.RaiseListChangedEvents = False
+                                    ReceiveMemoList.RemoveAt(위치)
+                                    ReceiveMemoList.RaiseListChangedEvents = True
+                                End If
 
                                 LabelSender.Text = ""
                                 LabelReceiveTime.Text = ""
@@ -299,7 +307,13 @@ Partial Public Class Form_MemoBox
                         For Each 열 In 선택된열
                             Try
                                 전송data = "BC" & SendMemoList.Item(열.Index).MemoID & Chr(2) & SendMemoList.Item(열.Index).SenderID
+                                Dim 위치 As Integer = 열.Index
                                 DataGridView3.Rows.Remove(열)
+                                If SendMemoList.Count > DataGridView3.Rows.Count Then
+                                    SendMemoList.RaiseListChangedEvents = False
+                                    SendMemoList.RemoveAt(위치)
+                                    SendMemoList.RaiseListChangedEvents = True
+                                End If
 
                                 LabelSender.Text = ""
                                 LabelReceiveTime.Text = ""
@@ -332,7 +346,13 @@ Partial Public Class Form_MemoBox
                         For Each 열 In 선택된열
                             Try
                                 전송data = "DC" & DialogList.Item(열.Index).DialogID
+                                Dim 위치 As Integer = 열.Index
                                 DataGridView1.Rows.Remove(열)
+                                If DialogList.Count > DataGridView1.Rows.Count Then
+                                    DialogList.RaiseListChangedEvents = False
+                                    DialogList.RemoveAt(위치)
+                                    DialogList.RaiseListChangedEvents = True
+                                End If
 
                                 LabelSender.Text = ""
                                 LabelReceiveTime.Text = ""

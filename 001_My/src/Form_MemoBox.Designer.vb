@@ -496,7 +496,7 @@ Partial Class Form_MemoBox
         Me.LabelReceiveTime.ForeColor = System.Drawing.Color.Black
         Me.LabelReceiveTime.Location = New System.Drawing.Point(7, 26)
         Me.LabelReceiveTime.Name = "LabelReceiveTime"
-        Me.LabelReceiveTime.Size = New System.Drawing.Size(64, 12)
+        Me.LabelReceiveTime.Size = New System.Drawing.Size(64, 15)
         Me.LabelReceiveTime.TabIndex = 61
         '
         'LabelSender
@@ -506,7 +506,7 @@ Partial Class Form_MemoBox
         Me.LabelSender.ForeColor = System.Drawing.Color.Black
         Me.LabelSender.Location = New System.Drawing.Point(7, 8)
         Me.LabelSender.Name = "LabelSender"
-        Me.LabelSender.Size = New System.Drawing.Size(64, 12)
+        Me.LabelSender.Size = New System.Drawing.Size(64, 15)
         Me.LabelSender.TabIndex = 60
         '
         'ReceiveTimeLabel
@@ -517,7 +517,7 @@ Partial Class Form_MemoBox
         Me.ReceiveTimeLabel.ForeColor = System.Drawing.Color.Black
         Me.ReceiveTimeLabel.Location = New System.Drawing.Point(77, 26)
         Me.ReceiveTimeLabel.Name = "ReceiveTimeLabel"
-        Me.ReceiveTimeLabel.Size = New System.Drawing.Size(225, 12)
+        Me.ReceiveTimeLabel.Size = New System.Drawing.Size(225, 15)
         Me.ReceiveTimeLabel.TabIndex = 59
         '
         'SenderLabel
@@ -528,7 +528,7 @@ Partial Class Form_MemoBox
         Me.SenderLabel.ForeColor = System.Drawing.Color.Black
         Me.SenderLabel.Location = New System.Drawing.Point(77, 8)
         Me.SenderLabel.Name = "SenderLabel"
-        Me.SenderLabel.Size = New System.Drawing.Size(225, 12)
+        Me.SenderLabel.Size = New System.Drawing.Size(225, 15)
         Me.SenderLabel.TabIndex = 58
         '
         'RichTextBox
@@ -564,7 +564,7 @@ Partial Class Form_MemoBox
         Me.UserComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.UserComboBox.ForeColor = System.Drawing.Color.Black
         Me.UserComboBox.FormattingEnabled = True
-        Me.UserComboBox.ItemHeight = 12
+        Me.UserComboBox.ItemHeight = 15
         Me.UserComboBox.Items.AddRange(New Object() {"대화 상대", "대화 제목"})
         Me.UserComboBox.Location = New System.Drawing.Point(179, 77)
         Me.UserComboBox.Name = "UserComboBox"
@@ -578,7 +578,7 @@ Partial Class Form_MemoBox
         Me.ComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox.ForeColor = System.Drawing.Color.Black
         Me.ComboBox.FormattingEnabled = True
-        Me.ComboBox.ItemHeight = 12
+        Me.ComboBox.ItemHeight = 15
         Me.ComboBox.Items.AddRange(New Object() {"쪽지 상대", "쪽지 제목"})
         Me.ComboBox.Location = New System.Drawing.Point(179, 77)
         Me.ComboBox.Name = "ComboBox"
@@ -745,7 +745,7 @@ Partial Class Form_MemoBox
         Me.LabelInfo.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.LabelInfo.Location = New System.Drawing.Point(3, 8)
         Me.LabelInfo.Name = "LabelInfo"
-        Me.LabelInfo.Size = New System.Drawing.Size(771, 12)
+        Me.LabelInfo.Size = New System.Drawing.Size(771, 15)
         Me.LabelInfo.TabIndex = 103
         '
         'PictureBoxResize
