@@ -8,12 +8,12 @@ Public Class MemoTests
 
     <Fact>
     Public Sub SendMemo_FromTreeMenu_ReachesTheUser()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         UI(Sub()
-               Press(Main.Picture_Company)
-               Main.CompanyTree.SelectedNode = CompanyTreeNodeList("Ulee")
+               RightClickUser("lee")
                Main.PopupMenu_쪽지보내기.PerformClick()
+               Main.PopupMenu.Close()
            End Sub)
         Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.SenderIDLabel.Text = "[과장] 이영희")
 
@@ -33,7 +33,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub SendMemo_ToSeveralFromUserPicker_UploadsTheAttachment()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Name As String = "보고서" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".bin"
         Dim FileData() As Byte = TestBytes(40000)
@@ -68,16 +68,13 @@ Public Class MemoTests
 
     <Fact>
     Public Sub SendMemo_FromChatWindow_GoesToTheParticipants()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         WaitFor(Function() UI(Function() CType(CompanyTreeNodeList("Ulee").Tag, UserInfoType).LoginState = 1))
         UI(Sub()
-               Press(Main.Picture_Company)
-               Dim Bounds As Rectangle = CompanyTreeNodeList("Ulee").Bounds
-               Dim Args As New MouseEventArgs(MouseButtons.Left, 2, Bounds.X + 5, Bounds.Y + Bounds.Height \ 2, 0)
-               Raise(Main.CompanyTree, "OnMouseDown", Args)
-               Raise(Main.CompanyTree, "OnMouseUp", Args)
-               Raise(Main.CompanyTree, "OnMouseDoubleClick", Args)
+               RightClickUser("lee")
+               Main.PopupMenu_대화하기.PerformClick()
+               Main.PopupMenu.Close()
            End Sub)
         Dim Chat As Form_Dialog = Nothing
         WaitFor(Function() UI(Function()
@@ -99,7 +96,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub ReceiveMemo_PopupOpensTheMemoWindowInTheSendersFont()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Before As Integer = UI(Function() CInt(Val(Mid(Main.MemoLabel.Text, 2))))
 
@@ -123,7 +120,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub ReceiveMemo_OpensTheWindowAtOnceWhenSetSo()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         UI(Sub() EnvironmentInfo.MemoReceiveType = 1)
         Try
@@ -145,7 +142,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub OfflineMemo_IsCountedAndListedAtLogin()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim MemoID As String = PeerMemo(Lee, "park", "자리에 없을 때 온 쪽지")
         Lee.Close()
@@ -166,7 +163,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub ReadReceipt_ShowsInTheSentBoxOnceTheMemoIsRead()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         UI(Sub() ShowMemoSend("lee"))
         Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.SenderIDLabel.Text = "[과장] 이영희")
@@ -196,7 +193,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub Reply_FromTheMemoWindow_GoesToTheSender()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Window As Form_MemoReceive = OpenedMemo(PeerMemo(Lee, "kim", "답장 주세요"))
 
@@ -214,7 +211,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub Forward_FromTheMemoWindow_CarriesTheAttachment()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Choi As New Peer("choi")
         Dim MemoID As String = Guid.NewGuid.ToString & "-lee"
@@ -250,7 +247,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub DownloadAttachment_SavesItInTheReceiveFolder()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim MemoID As String = Guid.NewGuid.ToString & "-lee"
         Dim Name As String = "자료" & Guid.NewGuid.ToString("N").Substring(0, 6) & ".bin"
@@ -273,7 +270,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_OpensFromTheCounterAndShowsTheSelectedMemo()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim MemoID As String = PeerMemo(Lee, "kim", "보관함에서 읽기")
 
@@ -292,7 +289,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_DeletesTheSelectedReceivedMemos()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim First As String = PeerMemo(Lee, "kim", "지울 쪽지 1")
         Dim Second As String = PeerMemo(Lee, "kim", "지울 쪽지 2")
@@ -318,7 +315,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_DeletesASentMemoForOneRecipient()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         UI(Sub() ShowMemoSend("lee" & Chr(3) & "park"))
         Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.SenderIDLabel.Text = "[과장] 이영희, [대리] 박민수")
@@ -349,7 +346,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_SearchSelectsTheMemosWithTheTitle()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Word As String = Guid.NewGuid.ToString("N").Substring(0, 8)
         Dim Hit As String = PeerMemo(Lee, "kim", "찾을 " & Word)
@@ -372,7 +369,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_ShowsTheProfileOfTheSender()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim MemoID As String = PeerMemo(Lee, "kim", "누가 보냈나")
         Dim Box As Form_MemoBox = OpenMemoBox()
@@ -392,7 +389,7 @@ Public Class MemoTests
 
     <Fact>
     Public Sub MemoBox_ForwardsTheSelectedMemoToPickedUsers()
-        Messenger.Login("kim")
+        LoginKim()
         Dim Lee As New Peer("lee")
         Dim Choi As New Peer("choi")
         Dim MemoID As String = PeerMemo(Lee, "kim", "보관함에서 전달")
@@ -494,6 +491,12 @@ Public Class MemoTests
 
     ' Helpers.
 
+    ' kim logged in, with memos arriving as popups (the default MemoReceiveType).
+    Private Sub LoginKim()
+        Messenger.Login("kim")
+        UI(Sub() EnvironmentInfo.MemoReceiveType = 0)
+    End Sub
+
     ' A memo from a peer: its RTF comes from a RichTextBox like the client's; font is name\3size\3style\3argb.
     Private Function PeerMemo(ByVal From As Peer, ByVal Receivers As String, ByVal Text As String, Optional ByVal Files As String = "", Optional ByVal FontData As String = "", Optional ByVal MemoID As String = "") As String
         If MemoID = "" Then MemoID = Guid.NewGuid.ToString & "-" & From.UserID
@@ -519,6 +522,15 @@ Public Class MemoTests
             Offset += 16384
         Loop
         WaitFor(Function() File.Exists(Path.Combine(Messenger.Server.FileFolder, MemoID, Name)) AndAlso New FileInfo(Path.Combine(Messenger.Server.FileFolder, MemoID, Name)).Length = FileData.Length)
+    End Sub
+
+    ' A right click on a user in the company tree: selects the user and opens the tree's menu.
+    Private Sub RightClickUser(ByVal UserID As String)
+        Press(Main.Picture_Company)
+        Dim Bounds As Rectangle = CompanyTreeNodeList("U" & UserID).Bounds
+        Dim Args As New MouseEventArgs(MouseButtons.Right, 1, Bounds.X + 5, Bounds.Y + Bounds.Height \ 2, 0)
+        Raise(Main.CompanyTree, "OnMouseDown", Args)
+        Raise(Main.CompanyTree, "OnMouseUp", Args)
     End Sub
 
     ' The memo's window, opened from its popup.
