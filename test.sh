@@ -22,10 +22,11 @@ RUNHOME=$(mktemp -d)
 RUNNER=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe)
 STATUS=0
 # Each test assembly in its own process: the client's and the setup program's classes share names.
+# A run that hangs prints its threads (SIGQUIT) and is ended after 30 minutes.
 for TESTS in tests/bin/Debug/net48/Tests.dll tests/Setup/bin/Debug/net48/SetupTests.dll; do
     NAME=$(basename "$TESTS" .dll)
     mkdir -p "$RUNHOME/$NAME"
-    HOME=$RUNHOME/$NAME TMPDIR=$RUNHOME/$NAME MONO_IOMAP=all mono "$RUNNER" "$TESTS" -noappdomain -parallel none -xml "$RUNHOME/$NAME.xml" || STATUS=1
+    HOME=$RUNHOME/$NAME TMPDIR=$RUNHOME/$NAME MONO_IOMAP=all timeout -s QUIT -k 30 1800 mono "$RUNNER" "$TESTS" -noappdomain -parallel none -xml "$RUNHOME/$NAME.xml" || STATUS=1
 done
 
 python3 - "$RUNHOME"/*.xml <<'PY'

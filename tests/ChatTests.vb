@@ -447,7 +447,7 @@ Public Class ChatTests
                    CType(PrivateField(Dialog.FontDialog, "underlinedCheckBox"), CheckBox).Checked = True
                    CType(PrivateField(Dialog.FontDialog, "okButton"), Button).PerformClick()
                End Sub)
-            WaitFor(Function() UI(Function() DisplayFont.Underline))
+            WaitFor(Function() UI(Function() Not CType(PrivateField(Dialog.FontDialog, "form"), Form).Visible AndAlso DisplayFont.Underline))
             Assert.Equal("4", Split(UI(Function() EnvironmentInfo.FontInfo), ChrW(3))(2))
 
             UI(Sub()
@@ -513,16 +513,19 @@ Public Class ChatTests
     <Fact>
     Public Sub PeerLink_ConnectsToAnotherClientOnThisMachine()
         Login("kim")
+        Dim PortBefore As Integer = UI(Function() GetUserInfo("lee").PrivateUserPort)
         Dim Child As Process = StartChild(New Dictionary(Of String, String) From {
             {"MessengerServerPortNo", Messenger.Server.PortNo.ToString}, {"LoginID", "lee"}, {"LoginIDSaveFlag", "True"},
             {"AutoLogin", "True"}, {"LoginPassword", EncryptData("1234")}})
         Try
-            WaitFor(Function() UI(Function() GetUserInfo("lee").LoginState = 1), 60)
+            WaitFor(Function() UI(Function() GetUserInfo("lee").LoginState = 1 AndAlso GetUserInfo("lee").PrivateUserPort <> PortBefore), 60)
+            ' The other client listens once it has built its trees, just after it shows as online.
+            Thread.Sleep(3000)
             ClickUser("lee", 2)
             FindDialog("kim", "lee")
 
+            WaitFor(Function() UI(Function() Main.Socket.UserSocketList.ContainsKey("lee") AndAlso Main.Socket.UserSocketList("lee").IsConnect))
             Dim Link As Class_User = UI(Function() Main.Socket.UserSocketList("lee"))
-            WaitFor(Function() Link.IsConnect)
             Thread.Sleep(2000)
             Assert.True(Link.IsConnect)
         Finally

@@ -501,7 +501,7 @@ Public Class MainWindowTests
         Thread.Sleep(1000)
         Process.Start("xdotool", "mousemove 780 169").WaitForExit()
         Thread.Sleep(500)
-        Process.Start("xdotool", "click 1").WaitForExit()
+        Process.Start("xdotool", "click 1 mousemove 1279 0").WaitForExit()
 
         Assert.True(Child.WaitForExit(30000))
         Park.WaitFrame("AE", Function(F) F(2) = "choi" And F(3) = "0")

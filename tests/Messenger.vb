@@ -170,6 +170,10 @@ Public Module Messenger
         Info.WorkingDirectory = TestFolder
         Info.EnvironmentVariables("HOME") = Home
         Info.EnvironmentVariables("TMPDIR") = Home
+        ' The mouse is parked in a corner no window of another client covers: when a client process
+        ' ends, X may destroy its windows while Mono walks the windows under the mouse (the client's
+        ' idle check reads Cursor.Position), and that walk never ends on a window that is gone.
+        Process.Start("xdotool", "mousemove 1279 0").WaitForExit()
         StartChild = Process.Start(Info)
         Children.Add(StartChild)
     End Function

@@ -5,22 +5,36 @@ Imports Microsoft.Win32
 ' are read back by ReadEnvironmentInfo and take effect in the running program; the nickname, links and
 ' password go to the server.
 Public Class SettingTests
+    Implements IDisposable
+
+    ' After each test, back to the settings of a first start, for the other tests.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Using Key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryPath, True)
+            For Each Field As Reflection.FieldInfo In GetType(EnvironmentInfoType).GetFields()
+                If Field.Name <> "LoginIDSaveFlag" AndAlso Field.Name <> "AlwaysOnTopFlag" Then Key.DeleteValue(Field.Name, False)
+            Next
+        End Using
+        UI(Sub() ReadEnvironmentInfo())
+    End Sub
+
+    Private LastSetting As Form_Setting
 
     ' Opens the settings window with this (modal) opener and returns it once loaded.
     Private Function OpenSetting(ByVal Opener As Action) As Form_Setting
         UILater(Opener)
         WaitFor(Function() OpenForm("Form_Setting") IsNot Nothing AndAlso OpenForm("Form_Setting").Visible)
-        Return OpenForm("Form_Setting")
+        LastSetting = OpenForm("Form_Setting")
+        Return LastSetting
     End Function
 
     Private Function OpenSetting() As Form_Setting
         Return OpenSetting(Sub() Main.MainMenu_환경설정.PerformClick())
     End Function
 
-    ' Waits until the window is closed; the main window then becomes the active one again, as the
-    ' window manager makes it when a user closes a window.
+    ' Waits until the window is closed and disposed (its ShowDialog is over); the main window then
+    ' becomes the active one again, as the window manager makes it when a user closes a window.
     Private Sub WaitClosed()
-        WaitFor(Function() OpenForm("Form_Setting") Is Nothing AndAlso UI(Function() Main.Enabled))
+        WaitFor(Function() LastSetting.IsDisposed AndAlso UI(Function() Main.Enabled))
         UI(Sub() Main.Activate())
     End Sub
 
@@ -212,17 +226,10 @@ Public Class SettingTests
         Assert.True(Directory.Exists(Folder))
         Assert.Equal(15, Read.MemoReceiveHideSecond)
         Assert.Equal("가상 카메라", Read.VideoCaptureDevice)
+        ' The chat font (FontInfo, FontColor) is the chat window's own, not a setting.
         For Each Field As Reflection.FieldInfo In GetType(EnvironmentInfoType).GetFields()
-            Assert.Equal(Field.GetValue(Written), Field.GetValue(Read))
+            If Field.Name <> "FontInfo" AndAlso Field.Name <> "FontColor" Then Assert.Equal(Field.GetValue(Written), Field.GetValue(Read))
         Next
-
-        ' Back to the start values of a first start, for the other tests.
-        Using Key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryPath, True)
-            For Each Field As Reflection.FieldInfo In GetType(EnvironmentInfoType).GetFields()
-                If Field.Name <> "LoginIDSaveFlag" AndAlso Field.Name <> "AlwaysOnTopFlag" Then Key.DeleteValue(Field.Name, False)
-            Next
-        End Using
-        UI(Sub() ReadEnvironmentInfo())
     End Sub
 
     <Fact>

@@ -299,8 +299,7 @@ As Integer
     Public Shadows Sub SaveFile(ByVal Data As IO.Stream, ByVal FileType As RichTextBoxStreamType)
         If FileType <> RichTextBoxStreamType.RichText Or InStr(Me.Rtf, "Mono RichTextBox") = 0 Then MyBase.SaveFile(Data, FileType) : Exit Sub
 
-        Dim Rtf As String = System.Text.RegularExpressions.Regex.Replace(Me.Rtf, "\\'([0-9A-F]{4})", Function(Found) "\u" & Convert.ToInt16(Found.Groups(1).Value, 16) & "?")
-        Dim Bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(Rtf)
+        Dim Bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(GetRtf(Me))
         Data.Write(Bytes, 0, Bytes.Length)
     End Sub
 
