@@ -347,7 +347,8 @@ Public Class RemoteSession
             Link.Close()
         Next
         Lee.Close()
-        WaitFor(Function() UI(Function() GetUserInfo("lee").LoginState = 0))
+        ' The next session can be accepted only once this one is over.
+        WaitFor(Function() UI(Function() GetUserInfo("lee").LoginState = 0 AndAlso Not IsRemoteControl))
     End Sub
 End Class
 
