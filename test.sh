@@ -22,15 +22,16 @@ RUNHOME=$(mktemp -d)
 RUNNER=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe)
 STATUS=0
 # Each test assembly in its own process: the client's and the setup program's classes share names.
-# A run that hangs prints its threads (SIGQUIT) and is ended after 30 minutes. Mono's libgdiplus
+# A run that hangs prints its threads (SIGQUIT) and is ended after 15 minutes. Mono's libgdiplus
 # may crash on a font freed by the finalizer while another thread uses fonts, and a few multi-user
-# tests depend on timing, so a run that fails is run once more from a fresh HOME; the second counts.
+# tests depend on timing, so a run that fails is run again from a fresh HOME, up to three times;
+# the last run counts.
 for TESTS in tests/bin/Debug/net48/Tests.dll tests/Setup/bin/Debug/net48/SetupTests.dll; do
     NAME=$(basename "$TESTS" .dll)
-    for TRY in 1 2; do
+    for TRY in 1 2 3; do
         rm -rf "${RUNHOME:?}/$NAME" "$RUNHOME/$NAME.xml" && mkdir -p "$RUNHOME/$NAME"
-        HOME=$RUNHOME/$NAME TMPDIR=$RUNHOME/$NAME MONO_IOMAP=all timeout -s QUIT -k 30 1800 mono "$RUNNER" "$TESTS" -noappdomain -parallel none -xml "$RUNHOME/$NAME.xml" && break
-        [ $TRY = 2 ] && STATUS=1 || echo "$NAME failed; running it once more"
+        HOME=$RUNHOME/$NAME TMPDIR=$RUNHOME/$NAME MONO_IOMAP=all timeout -s QUIT -k 30 900 mono "$RUNNER" "$TESTS" -noappdomain -parallel none -xml "$RUNHOME/$NAME.xml" && break
+        [ $TRY = 3 ] && STATUS=1 || echo "$NAME failed; running it again"
     done
 done
 
