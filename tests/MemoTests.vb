@@ -67,6 +67,36 @@ Public Class MemoTests
     End Sub
 
     <Fact>
+    Public Sub SendMemo_KeysTypedAfterThePickersReachTheText()
+        LoginKim()
+        Dim Lee As New Peer("lee")
+        Dim FilePath As String = Path.Combine(Path.GetTempPath(), "typed.bin")
+        File.WriteAllBytes(FilePath, TestBytes(100))
+        UI(Sub() ShowMemoSend(""))
+        Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.SenderIDLabel.Text = "")
+
+        UILater(Sub() Press(Send.Icon2))
+        ChatTests.AnswerFileDialog(Send.OpenFileDialog, FilePath)
+        UILater(Sub() Press(Send.PictureBox_ReceiveUser))
+        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
+        Dim Picker As Form_UserList = OpenForm("Form_UserList")
+        UI(Sub()
+               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
+                   If CType(Node.Tag, UserInfoType).LoginID = "Ulee" Then Node.Checked = True
+               Next
+               Press(Picker.Ok_Button)
+           End Sub)
+        WaitFor(Function() UI(Function() Send.SenderIDLabel.Text = "[과장] 이영희" AndAlso Send.ListView.Items.Count = 1))
+
+        Dim Place As Point = UI(Function() Send.RichTextBox.PointToScreen(New Point(30, 20)))
+        Process.Start("xdotool", "mousemove " & Place.X & " " & Place.Y & " click 1 sleep 0.3 type --delay 20 typed").WaitForExit()
+        WaitFor(Function() UI(Function() Send.RichTextBox.Text = "typed"), 5)
+        UI(Sub() Press(Send.Icon3))
+        Lee.WaitFrame("AS", Function(F) F(8) = "typed", 20)
+        Lee.Close()
+    End Sub
+
+    <Fact>
     Public Sub SendMemo_FromChatWindow_GoesToTheParticipants()
         LoginKim()
         Dim Lee As New Peer("lee")

@@ -356,6 +356,8 @@ Public Class Form_MemoSend
             RichTextBox.Font = MemoFont
             RichTextBox.ForeColor = MemoColor
         End If
+        ' Under Mono without a window manager no control has the keys once a modal dialog has closed.
+        RichTextBox.Focus()
     End Sub
 
 #End Region
@@ -383,6 +385,7 @@ Public Class Form_MemoSend
                 End If
             Next
         End If
+        RichTextBox.Focus()
     End Sub
 #End Region
 
@@ -686,6 +689,7 @@ Public Class Form_MemoSend
         End If
 
         SenderIDLabel.Text = DisplayDestinationUser()
+        RichTextBox.Focus()
     End Sub
 
     Private Sub PictureBox_ReceiveUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox_ReceiveUser.Click
