@@ -151,7 +151,7 @@ Partial Class Form_Control
         Me.Description_Label1.ForeColor = System.Drawing.Color.Black
         Me.Description_Label1.Location = New System.Drawing.Point(243, 6)
         Me.Description_Label1.Name = "Description_Label1"
-        Me.Description_Label1.Size = New System.Drawing.Size(177, 12)
+        Me.Description_Label1.Size = New System.Drawing.Size(177, 15)
         Me.Description_Label1.TabIndex = 120
         Me.Description_Label1.TextAlign = System.Drawing.ContentAlignment.TopRight
         '

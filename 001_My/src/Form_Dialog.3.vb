@@ -56,6 +56,8 @@ Partial Public Class Form_Dialog
         DisplayOpacityBar(1)
 
         ' 상대방 화면에너블 일단 막자
+        ' Mono keeps a handle made before its parent's on a hidden window, so the band's panel gets its own first.
+        Dim BandHandle As IntPtr = Me.UserOther.Handle
         Try
             SetWindowLong(Me.UserOtherText.Handle, -20, 32)
         Catch

@@ -260,7 +260,7 @@ Partial Class Form_Main
         Me.Label_Relogin1.ForeColor = System.Drawing.Color.Gray
         Me.Label_Relogin1.Location = New System.Drawing.Point(0, 24)
         Me.Label_Relogin1.Name = "Label_Relogin1"
-        Me.Label_Relogin1.Size = New System.Drawing.Size(264, 12)
+        Me.Label_Relogin1.Size = New System.Drawing.Size(264, 15)
         Me.Label_Relogin1.TabIndex = 55
         Me.Label_Relogin1.Text = "서버 연결이 해제되었습니다."
         Me.Label_Relogin1.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -271,7 +271,7 @@ Partial Class Form_Main
         Me.Label_Relogin2.ForeColor = System.Drawing.Color.Gray
         Me.Label_Relogin2.Location = New System.Drawing.Point(0, 41)
         Me.Label_Relogin2.Name = "Label_Relogin2"
-        Me.Label_Relogin2.Size = New System.Drawing.Size(264, 12)
+        Me.Label_Relogin2.Size = New System.Drawing.Size(264, 15)
         Me.Label_Relogin2.TabIndex = 54
         Me.Label_Relogin2.Text = "로그인을 재시도합니다."
         Me.Label_Relogin2.TextAlign = System.Drawing.ContentAlignment.TopCenter

@@ -366,7 +366,7 @@ Partial Class Form_Main
         Me.Label_06.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.Label_06.Location = New System.Drawing.Point(3, 225)
         Me.Label_06.Name = "Label_06"
-        Me.Label_06.Size = New System.Drawing.Size(362, 12)
+        Me.Label_06.Size = New System.Drawing.Size(362, 15)
         Me.Label_06.TabIndex = 113
         Me.Label_06.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
@@ -378,7 +378,7 @@ Partial Class Form_Main
         Me.Label_02.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.Label_02.Location = New System.Drawing.Point(3, 25)
         Me.Label_02.Name = "Label_02"
-        Me.Label_02.Size = New System.Drawing.Size(362, 12)
+        Me.Label_02.Size = New System.Drawing.Size(362, 15)
         Me.Label_02.TabIndex = 111
         Me.Label_02.TextAlign = System.Drawing.ContentAlignment.BottomLeft
         '
@@ -404,7 +404,7 @@ Partial Class Form_Main
         Me.Label_01.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.Label_01.Location = New System.Drawing.Point(3, 7)
         Me.Label_01.Name = "Label_01"
-        Me.Label_01.Size = New System.Drawing.Size(362, 12)
+        Me.Label_01.Size = New System.Drawing.Size(362, 15)
         Me.Label_01.TabIndex = 1
         Me.Label_01.TextAlign = System.Drawing.ContentAlignment.BottomLeft
         '
