@@ -124,6 +124,35 @@ Public Class ChatTests
     End Sub
 
     <Fact>
+    Public Sub LinesWithLinks_ReadAsTypedAndEachLinkIsClicked()
+        Login("kim")
+        Dim Lee As New Peer("lee")
+        Try
+            ClickUser("lee", 2)
+            Dim Dialog As Form_Dialog = FindDialog("kim", "lee")
+            Dim Clicked As New List(Of String)
+            UI(Sub() AddHandler Dialog.RichTextBox.LinkClicked, Sub(Sender, e) Clicked.Add(e.LinkText))
+
+            For Each Line As String In New String() {"see http://example.com/wiki ok", "go www.core.kr"}
+                UI(Sub()
+                       Dialog.TextBox.Text = Line
+                       PressKey(Dialog.TextBox, Keys.Enter)
+                   End Sub)
+                Lee.WaitFrame("AQ")
+            Next
+
+            Dim Shown As String = Transcript(Dialog).Replace(Chr(1) & "Fhttp://example.com/wiki", "").Replace(Chr(1) & "Fwww.core.kr", "")
+            Assert.EndsWith("님의 말 : " & vbCrLf & "see http://example.com/wiki ok" & vbCrLf & "go www.core.kr" & vbCrLf, Shown)
+            ClickLink(Dialog, "http://example.com/wiki")
+            ClickLink(Dialog, "www.core.kr")
+            Assert.Equal(New String() {"http://example.com/wiki" & Chr(1) & "Fhttp://example.com/wiki", "www.core.kr" & Chr(1) & "Fwww.core.kr"}, Clicked.ToArray)
+        Finally
+            CloseDialogs()
+            Lee.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IncomingLine_OpensWindowWithAlertInTheSendersFontAndColour()
         Login("kim")
         Dim Lee As New Peer("lee")
