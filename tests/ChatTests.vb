@@ -133,16 +133,20 @@ Public Class ChatTests
             Dim Clicked As New List(Of String)
             UI(Sub() AddHandler Dialog.RichTextBox.LinkClicked, Sub(Sender, e) Clicked.Add(e.LinkText))
 
+            ' The first message has a line break typed with Shift+Enter before its link.
             For Each Line As String In New String() {"see http://example.com/wiki ok", "go www.core.kr"}
                 UI(Sub()
-                       Dialog.TextBox.Text = Line
+                       If Line.StartsWith("see") Then
+                           Dialog.TextBox.Text = "first line"
+                           PressKey(Dialog.TextBox, Keys.Enter Or Keys.Shift)
+                       End If
+                       Dialog.TextBox.AppendText(Line)
                        PressKey(Dialog.TextBox, Keys.Enter)
                    End Sub)
                 Lee.WaitFrame("AQ")
             Next
 
-            Dim Shown As String = Transcript(Dialog).Replace(Chr(1) & "Fhttp://example.com/wiki", "").Replace(Chr(1) & "Fwww.core.kr", "")
-            Assert.EndsWith("님의 말 : " & vbCrLf & "see http://example.com/wiki ok" & vbCrLf & "go www.core.kr" & vbCrLf, Shown)
+            Assert.EndsWith("님의 말 : " & vbLf & "first line" & vbLf & "see http://example.com/wiki" & Chr(1) & "Fhttp://example.com/wiki ok" & vbLf & "go www.core.kr" & Chr(1) & "Fwww.core.kr" & vbLf, Transcript(Dialog).Replace(vbCr, ""))
             ClickLink(Dialog, "http://example.com/wiki")
             ClickLink(Dialog, "www.core.kr")
             Assert.Equal(New String() {"http://example.com/wiki" & Chr(1) & "Fhttp://example.com/wiki", "www.core.kr" & Chr(1) & "Fwww.core.kr"}, Clicked.ToArray)

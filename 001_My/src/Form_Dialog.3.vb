@@ -96,6 +96,9 @@ Partial Public Class Form_Dialog
             Exit Sub
         End If
 
+        ' Mono's RichTextBox gives a line break as CR LF where RichEdit gives LF, and the lines are split at LF.
+        Message = Replace(Message, vbCrLf, vbLf)
+
         ' 외부 디스플레이 루틴 호출
         OutternalDisplayMessage("", Message, Nothing, 0, SystemMessageType, 1)
     End Sub
