@@ -43,15 +43,7 @@ Public Class MemoTests
         Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.SenderIDLabel.Text = "")
 
         UILater(Sub() Press(Send.PictureBox_ReceiveUser))
-        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
-        Dim Picker As Form_UserList = OpenForm("Form_UserList")
-        UI(Sub()
-               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
-                   Dim Info As UserInfoType = Node.Tag
-                   If Info.LoginID = "Ulee" Or Info.LoginID = "Upark" Then Node.Checked = True
-               Next
-               Press(Picker.Ok_Button)
-           End Sub)
+        PickUsers("lee", "park")
         WaitFor(Function() UI(Function() Send.SenderIDLabel.Text = "[과장] 이영희, [대리] 박민수"))
         UI(Sub()
                Raise(Send.ListView, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {FilePath}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
@@ -78,14 +70,7 @@ Public Class MemoTests
         UILater(Sub() Press(Send.Icon2))
         ChatTests.AnswerFileDialog(Send.OpenFileDialog, FilePath)
         UILater(Sub() Press(Send.PictureBox_ReceiveUser))
-        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
-        Dim Picker As Form_UserList = OpenForm("Form_UserList")
-        UI(Sub()
-               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
-                   If CType(Node.Tag, UserInfoType).LoginID = "Ulee" Then Node.Checked = True
-               Next
-               Press(Picker.Ok_Button)
-           End Sub)
+        PickUsers("lee")
         WaitFor(Function() UI(Function() Send.SenderIDLabel.Text = "[과장] 이영희" AndAlso Send.ListView.Items.Count = 1))
 
         Dim Place As Point = UI(Function() Send.RichTextBox.PointToScreen(New Point(30, 20)))
@@ -252,14 +237,7 @@ Public Class MemoTests
         UI(Sub() Press(Window.Icon2))
         Dim Send As Form_MemoSend = WaitMemoSend(Function(F) F.ReadOnlyFlag)
         UILater(Sub() Press(Send.PictureBox_ReceiveUser))
-        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
-        Dim Picker As Form_UserList = OpenForm("Form_UserList")
-        UI(Sub()
-               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
-                   If CType(Node.Tag, UserInfoType).LoginID = "Uchoi" Then Node.Checked = True
-               Next
-               Press(Picker.Ok_Button)
-           End Sub)
+        PickUsers("choi")
         WaitFor(Function() UI(Function() Send.SenderIDLabel.Text = "[사원] 최지은"))
         UI(Sub()
                Press(Send.Icon3)
@@ -427,14 +405,7 @@ Public Class MemoTests
         SelectMemo(Box, MemoID)
 
         UILater(Sub() Press(Box.Icon3))
-        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
-        Dim Picker As Form_UserList = OpenForm("Form_UserList")
-        UI(Sub()
-               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
-                   If CType(Node.Tag, UserInfoType).LoginID = "Uchoi" Then Node.Checked = True
-               Next
-               Press(Picker.Ok_Button)
-           End Sub)
+        PickUsers("choi")
 
         Dim Memo As String() = Choi.WaitFrame("AS", Function(F) F(8) = "보관함에서 전달")
         Assert.Equal("kim", Memo(3))
@@ -582,6 +553,18 @@ Public Class MemoTests
                               End Function))
         Return Found
     End Function
+
+    ' Checks these users in the user picker that a handler opened and presses OK.
+    Private Sub PickUsers(ByVal ParamArray UserIDs() As String)
+        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
+        Dim Picker As Form_UserList = OpenForm("Form_UserList")
+        UI(Sub()
+               For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
+                   If Array.Exists(UserIDs, Function(ID) "U" & ID = CType(Node.Tag, UserInfoType).LoginID) Then Node.Checked = True
+               Next
+               Press(Picker.Ok_Button)
+           End Sub)
+    End Sub
 
     Private Function WaitMemoSend(ByVal Test As Func(Of Form_MemoSend, Boolean)) As Form_MemoSend
         Dim Found As Form_MemoSend = Nothing
