@@ -134,12 +134,12 @@ Public Class ChatTests
             UI(Sub() AddHandler Dialog.RichTextBox.LinkClicked, Sub(Sender, e) Clicked.Add(e.LinkText))
 
             ' The first message has a line break typed with Shift+Enter before its link.
+            UI(Sub()
+                   Dialog.TextBox.Text = "first line"
+                   PressKey(Dialog.TextBox, Keys.Enter Or Keys.Shift)
+               End Sub)
             For Each Line As String In New String() {"see http://example.com/wiki ok", "go www.core.kr"}
                 UI(Sub()
-                       If Line.StartsWith("see") Then
-                           Dialog.TextBox.Text = "first line"
-                           PressKey(Dialog.TextBox, Keys.Enter Or Keys.Shift)
-                       End If
                        Dialog.TextBox.AppendText(Line)
                        PressKey(Dialog.TextBox, Keys.Enter)
                    End Sub)
