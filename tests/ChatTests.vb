@@ -269,6 +269,42 @@ Public Class ChatTests
         Return Nothing
     End Function
 
+    ' Under Mono without a window manager no control has the keys once a modal dialog has closed.
+    <Fact>
+    Public Sub KeysTypedAfterTheFontDialogAndTheInvitePicker_AreSent()
+        Login("kim")
+        Dim Lee As New Peer("lee")
+        Try
+            ClickUser("lee", 2)
+            Dim Dialog As Form_Dialog = FindDialog("kim", "lee")
+            Dim TypeLine = Sub(Text As String)
+                               Dim Place As Point = UI(Function() Dialog.TextBox.PointToScreen(New Point(20, 10)))
+                               Process.Start("xdotool", "mousemove " & Place.X & " " & Place.Y & " click 1 sleep 0.3 type --delay 20 """ & Text & """").WaitForExit()
+                               Process.Start("xdotool", "key Return").WaitForExit()
+                           End Sub
+
+            UILater(Sub() Press(Dialog.PictureBox_글꼴))
+            WaitFor(Function() UI(Function() CType(PrivateField(Dialog.FontDialog, "form"), Form).Visible))
+            UI(Sub() CType(PrivateField(Dialog.FontDialog, "okButton"), Button).PerformClick())
+            TypeLine("after font")
+            Lee.WaitFrame("AQ", Function(F) F(6) = "after font")
+
+            ' choi is offline, so the picker invites no one and no notice line is shown after it.
+            UILater(Sub() Press(Dialog.PictureBox_초대))
+            WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing AndAlso UI(Function() OpenForm("Form_UserList").Visible))
+            UI(Sub()
+                   Dim Picker As Form_UserList = OpenForm("Form_UserList")
+                   FindNode(Picker.CompanyTree.Nodes, "Uchoi").Checked = True
+                   Press(Picker.Ok_Button)
+               End Sub)
+            TypeLine("after invite")
+            Lee.WaitFrame("AQ", Function(F) F(6) = "after invite")
+        Finally
+            CloseDialogs()
+            Lee.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub UsersDroppedFromTheTree_AreInvited()
         Login("kim")

@@ -309,6 +309,7 @@ Partial Public Class Form_Dialog
             If Form_Setting.Visible = False Then
                 Form_Setting.TabControl1.SelectTab(0)
                 Form_Setting.ShowDialog(Me)
+                TextBox.Focus()
             End If
         End If
     End Sub

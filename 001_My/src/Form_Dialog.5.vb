@@ -160,6 +160,7 @@ Partial Public Class Form_Dialog
 
             If FileCount > 0 Then InternalDisplayMessage(FileList, 2)
         End If
+        TextBox.Focus()
     End Sub
 
     Private Sub TextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox.KeyDown

@@ -507,6 +507,7 @@ Partial Public Class Form_Dialog
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     FilePath = Me.SaveFileDialog1.FileName
                 Else
+                    Me.TextBox.Focus()
                     Exit Sub
                 End If
 

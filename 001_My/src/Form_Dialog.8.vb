@@ -46,6 +46,7 @@ Partial Class Form_Dialog
                 InternalDisplayMessage(SendFileInfo, MessageType.SendFile)
             End If
         End If
+        TextBox.Focus()
     End Sub
     ''' <summary>
     ''' Opens the shared settings form on its third tab. The Visible check keeps ShowDialog from
@@ -58,6 +59,7 @@ Partial Class Form_Dialog
             ' ShowDialog is modal, so this Focus call only runs after the settings form has been
             ' closed.
             Form_Setting.MyNickNameText.Focus()
+            TextBox.Focus()
         End If
     End Sub
 
@@ -68,6 +70,7 @@ Partial Class Form_Dialog
         If Form_Setting.Visible = False Then
             Form_Setting.TabControl1.SelectTab(0)
             Form_Setting.ShowDialog(Me)
+            TextBox.Focus()
         End If
     End Sub
 
@@ -380,6 +383,8 @@ Partial Class Form_Dialog
             WriteRegKey("Software\Soltato\Core Messenger", "FontInfo", EnvironmentInfo.FontInfo)
             WriteRegKey("Software\Soltato\Core Messenger", "FontColor", EnvironmentInfo.FontColor)
         End If
+        ' Under Mono without a window manager no control has the keys once a modal dialog has closed.
+        TextBox.Focus()
     End Sub
 
     ''' <summary>
@@ -420,6 +425,7 @@ Partial Class Form_Dialog
         Form_UserList.PreUserList = ""
         ' Modal, so MemoSendUserList is only read after the user has closed the picker.
         Form_UserList.ShowDialog(Me)
+        TextBox.Focus()
         ' The picker's result is read from the shared MemoSendUserList, as IDs each followed by
         ' ChrW(3).
         Dim SendUserList As String() = Split(MemoSendUserList, ChrW(3))
