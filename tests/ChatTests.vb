@@ -291,12 +291,7 @@ Public Class ChatTests
 
             ' choi is offline, so the picker invites no one and no notice line is shown after it.
             UILater(Sub() Press(Dialog.PictureBox_초대))
-            WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing AndAlso UI(Function() OpenForm("Form_UserList").Visible))
-            UI(Sub()
-                   Dim Picker As Form_UserList = OpenForm("Form_UserList")
-                   FindNode(Picker.CompanyTree.Nodes, "Uchoi").Checked = True
-                   Press(Picker.Ok_Button)
-               End Sub)
+            MemoTests.PickUsers("choi")
             TypeLine("after invite")
             Lee.WaitFrame("AQ", Function(F) F(6) = "after invite")
         Finally

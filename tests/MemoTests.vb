@@ -555,8 +555,8 @@ Public Class MemoTests
     End Function
 
     ' Checks these users in the user picker that a handler opened and presses OK.
-    Private Sub PickUsers(ByVal ParamArray UserIDs() As String)
-        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing)
+    Public Shared Sub PickUsers(ByVal ParamArray UserIDs() As String)
+        WaitFor(Function() OpenForm("Form_UserList") IsNot Nothing AndAlso UI(Function() OpenForm("Form_UserList").Visible))
         Dim Picker As Form_UserList = OpenForm("Form_UserList")
         UI(Sub()
                For Each Node As TreeNode In AllNodes(Picker.CompanyTree.Nodes)
@@ -652,7 +652,7 @@ Public Class MemoTests
                   End Function)
     End Function
 
-    Private Function AllNodes(ByVal Nodes As TreeNodeCollection) As List(Of TreeNode)
+    Private Shared Function AllNodes(ByVal Nodes As TreeNodeCollection) As List(Of TreeNode)
         Dim List As New List(Of TreeNode)
         For Each Node As TreeNode In Nodes
             List.Add(Node)
