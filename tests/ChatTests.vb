@@ -271,7 +271,7 @@ Public Class ChatTests
 
     ' Under Mono without a window manager no control has the keys once a modal dialog has closed.
     <Fact>
-    Public Sub KeysTypedAfterTheFontDialogAndTheInvitePicker_AreSent()
+    Public Sub KeysTypedAfterTheFontDialogTheInvitePickerAndADeclinedClose_AreSent()
         Login("kim")
         Dim Lee As New Peer("lee")
         Try
@@ -294,6 +294,16 @@ Public Class ChatTests
             MemoTests.PickUsers("choi")
             TypeLine("after invite")
             Lee.WaitFrame("AQ", Function(F) F(6) = "after invite")
+
+            ' A file offered to lee waits, so closing the window asks first; 취소 keeps it open.
+            UILater(Sub() Press(Dialog.PictureBox_파일))
+            AnswerFileDialog(Dialog.OpenFileDialog, GetType(ChatTests).Assembly.Location)
+            Lee.WaitFrame("BD")
+            UILater(Sub() Dialog.Close())
+            WaitFor(Function() OpenForm("Form_QuestionBox") IsNot Nothing)
+            UI(Sub() Press(CType(OpenForm("Form_QuestionBox"), Form_QuetionBox).Close_Button))
+            TypeLine("after declined close")
+            Lee.WaitFrame("AQ", Function(F) F(6) = "after declined close")
         Finally
             CloseDialogs()
             Lee.Close()

@@ -172,6 +172,7 @@ Partial Public Class Form_Dialog
                 If LogoutProcessFlag = False Then
                     If ShowQuestionBox("코어 메신저", "현재 파일을 전송 중 입니다. 대화창을 닫으면 파일\n전송이 중지됩니다.", False) = False Then
                         e.Cancel = True
+                        TextBox.Focus()
 
                         Exit Sub
                     End If
@@ -180,6 +181,7 @@ Partial Public Class Form_Dialog
                 If LogoutProcessFlag = False Then
                     If ShowQuestionBox("코어 메신저", "현재 파일을 다운로드 중 입니다. 대화창을 닫으면 파일\n다운로드가 중지됩니다.", False) = False Then
                         e.Cancel = True
+                        TextBox.Focus()
 
                         Exit Sub
                     End If
@@ -188,6 +190,7 @@ Partial Public Class Form_Dialog
                 If LogoutProcessFlag = False Then
                     If ShowQuestionBox("코어 메신저", "현재 파일을 송수신중 입니다. 대화창을 닫으면 파일\n송수신이 중지됩니다.", False) = False Then
                         e.Cancel = True
+                        TextBox.Focus()
 
                         Exit Sub
                     End If
