@@ -25,8 +25,8 @@ Public Class Class_Camera
     Private MediaEvent As IMediaEvent
 
     ''' <summary>
-    ''' Capture device bound by its friendly name from EnvironmentInfo. GetCameraResolution also
-    ''' writes this field while it probes another device.
+    ''' Capture device bound by its friendly name from EnvironmentInfo. GetCameraResolution uses
+    ''' its own local of the same name while it probes another device.
     ''' </summary>
     Private VideoCapture As IBaseFilter
     Private SmartTee As IBaseFilter
@@ -291,10 +291,18 @@ Public Class Class_Camera
 
             If Info.name = Pinname Then
                 DsUtils.FreePinInfo(Info)
+                Marshal.FreeCoTaskMem(Fetched)
+                Try : Marshal.ReleaseComObject(PinEnum) : Catch : End Try
 
                 Return Pins(0)
             End If
+
+            DsUtils.FreePinInfo(Info)
+            Try : Marshal.ReleaseComObject(Pins(0)) : Catch : End Try
         End While
+
+        Marshal.FreeCoTaskMem(Fetched)
+        Try : Marshal.ReleaseComObject(PinEnum) : Catch : End Try
 
         Return Nothing
     End Function
@@ -358,6 +366,10 @@ Public Class Class_Camera
                     Caua.pElems = PinfilterPages
                     Caua.cElems = Caua.cElems + Cauuc.cElems
                 End If
+            End If
+
+            If Not CapPin Is Nothing Then
+                Marshal.ReleaseComObject(CapPin)
             End If
 
             Dim CapObj As Object = Dev
@@ -467,6 +479,7 @@ Public Class Class_Camera
         ' does not replace the preview graph's builder objects.
         Dim CaptureGraph As ICaptureGraphBuilder2 = Nothing
         Dim GraphBuilder As IGraphBuilder = Nothing
+        Dim VideoCapture As IBaseFilter = Nothing
 
         Dim Capabilities As Integer
         Dim Size As Integer
@@ -487,8 +500,8 @@ Public Class Class_Camera
             hr = CaptureGraph.SetFiltergraph(GraphBuilder)
 
             If hr = 0 Then
-                ' This assigns the class field, not a local, so it replaces the device reference
-                ' held for the preview graph.
+                ' This assigns the local above, so the device reference held for the preview
+                ' graph is left as it is.
                 VideoCapture = CreateFilter(FilterCategory.VideoInputDevice, VideoCaptureName)
                 hr = GraphBuilder.AddFilter(VideoCapture, VideoCaptureName)
 
@@ -503,7 +516,7 @@ Public Class Class_Camera
 
                             If hr = 0 Then
                                 If Capabilities > 0 Then
-                                    For i = 0 To Capabilities
+                                    For i = 0 To Capabilities - 1
                                         Dim AMMediaType As New AMMediaType
                                         Dim Info As IntPtr = IntPtr.Zero
 
@@ -527,9 +540,10 @@ Public Class Class_Camera
                                                 End If
                                             End With
 
-                                            Marshal.FreeCoTaskMem(Info)
                                             DsUtils.FreeAMMediaType(AMMediaType)
                                         End If
+
+                                        Marshal.FreeCoTaskMem(Info)
                                     Next
                                 End If
                             End If
@@ -549,6 +563,7 @@ Public Class Class_Camera
 
         Try : Marshal.ReleaseComObject(GraphBuilder) : Catch : End Try
         Try : Marshal.ReleaseComObject(CaptureGraph) : Catch : End Try
+        Try : Marshal.ReleaseComObject(VideoCapture) : Catch : End Try
 
         GraphBuilder = Nothing
         CaptureGraph = Nothing
@@ -594,7 +609,7 @@ Public Class Class_Camera
 
         If hr = 0 Then
             If Capabilities > 0 Then
-                For i = 0 To Capabilities
+                For i = 0 To Capabilities - 1
                     Dim AMMediaType As New AMMediaType
                     Dim Info As IntPtr = IntPtr.Zero
 
@@ -613,13 +628,17 @@ Public Class Class_Camera
                             If .Planes = 1 AndAlso .Width = Width And .Height = Height Then
                                 hr = VideoStreamConfig.SetFormat(AMMediaType)
 
+                                Marshal.FreeCoTaskMem(Info)
+                                DsUtils.FreeAMMediaType(AMMediaType)
+
                                 Exit Sub
                             End If
                         End With
 
-                        Marshal.FreeCoTaskMem(Info)
                         DsUtils.FreeAMMediaType(AMMediaType)
                     End If
+
+                    Marshal.FreeCoTaskMem(Info)
                 Next
             End If
         End If
