@@ -32,6 +32,7 @@ Public Class Class_Socket
 
                 While ProcessQueue.Count <> 0
                     SyncLock ProcessQueue
+                        If ProcessQueue.Count = 0 Then Exit While
                         ProcessInfo = ProcessQueue.Dequeue
                     End SyncLock
 
@@ -73,7 +74,10 @@ Public Class Class_Socket
         Try
             SocketCloseFlag = False
 
-            ProcessQueue.Clear()
+            SyncLock ProcessQueue
+                ProcessQueue.Clear()
+            End SyncLock
+            TotalReceiveBufferSize = 0
 
             UserSocket = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
             UserSocket.SetSocketOption(System.Net.Sockets.SocketOptionLevel.Socket, System.Net.Sockets.SocketOptionName.ReuseAddress, True)
@@ -112,7 +116,7 @@ Public Class Class_Socket
             ListenSocket.BeginAccept(AddressOf AcceptComplete, Nothing)
             RaiseEvent SocketAccept()
         Catch
-            RaiseEvent SocketClose(3)
+            If SocketCloseFlag = False Then RaiseEvent SocketClose(3)
         End Try
     End Sub
 
