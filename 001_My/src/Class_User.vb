@@ -39,6 +39,7 @@ Public Class Class_User
     'IP 교환 후 연결 완료
     Private Sub ConnectComplete(ByVal ar As IAsyncResult)
         Try
+            UserSocket.EndConnect(ar)
             IsConnect = True
 
             SendData("AA" & MyInfo.LoginID)
@@ -46,7 +47,7 @@ Public Class Class_User
             '데이터 수신
             UserSocket.BeginReceive(InternalReceiveBuffer, 0, InternalReceiveBuffer.Length, System.Net.Sockets.SocketFlags.None, AddressOf ReceiveComplete, Nothing)
         Catch
-            IsConnect = False
+            SocketClose()
         End Try
     End Sub
 
