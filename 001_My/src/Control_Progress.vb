@@ -32,9 +32,10 @@ Public Class Control_Progress
         aBrush = New Drawing.SolidBrush(InColor)
         aGrp.FillRectangle(aBrush, 0, 0, InPercent, 18)
 
-        aGrp.DrawString(InFilePosition, New Font("굴림", 9), Brushes.Black, 1, 2)
+        Using aFont As New Font("굴림", 9)
+            aGrp.DrawString(InFilePosition, aFont, Brushes.Black, 1, 2)
+        End Using
 
         aBrush.Dispose()
-        aGrp.Dispose()
     End Sub
 End Class
