@@ -225,11 +225,11 @@ Public Class ExtensionTreeview
                         Me.SelectNode(Me.List_SelectedNode.Parent.LastNode)
                     End If
                 Else
-                    ' Plain End starts from the last child of the first root and keeps descending
+                    ' Plain End starts from the last root and keeps descending
                     ' while that last node is expanded and has children, then selects only that
                     ' node.
                     If Me.Nodes.Count > 0 Then
-                        CurrentNode = Me.Nodes(0).LastNode
+                        CurrentNode = Me.Nodes(Me.Nodes.Count - 1)
                         While CurrentNode.IsExpanded AndAlso _
                             CurrentNode.LastNode IsNot Nothing
                             CurrentNode = CurrentNode.LastNode
