@@ -38,7 +38,7 @@ Partial Public Class Form_Dialog
 
             ' Mid from position 1 with length 100 keeps at most the first 100 characters; a
             ' shorter title is sent whole.
-            SendPacket = "DA" & DialogGuid & Chr(2) & Module_Main.MyInfo.LoginID & Chr(2) & TempUserList & Chr(2) & Mid(DialogTitleData, 1, 100) & Chr(2) & System.Text.Encoding.UTF8.GetString(MStream.GetBuffer)
+            SendPacket = "DA" & DialogGuid & Chr(2) & Module_Main.MyInfo.LoginID & Chr(2) & TempUserList & Chr(2) & Mid(DialogTitleData, 1, 100) & Chr(2) & System.Text.Encoding.UTF8.GetString(MStream.ToArray())
             MStream.Dispose()
             Form_Main.Socket.SendData(SendPacket)
 
