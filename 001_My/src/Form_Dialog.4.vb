@@ -551,6 +551,7 @@ Partial Public Class Form_Dialog
                 For StringCount = 0 To UBound(TempStrings) - 1
 
                     TempString = TempStrings(StringCount)
+                    HasError = False
 
                     ' GetFileInfo is called before a slot is searched, so the size is known even
                     ' when no slot is free. There is no Try in this branch, so a missing file
