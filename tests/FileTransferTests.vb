@@ -259,6 +259,7 @@ Public Class FileTransferTests
         Login("kim")
         Dim Lee As New Peer("lee")
         Dim FileName As String = MakeFile(UniqueName("받다가.bin"))
+        Dim ReceivePath As String = UI(Function() EnvironmentInfo.FileReceivePath)
         Try
             Dim Dialog As Form_Dialog = Offer(Lee, FileName)
             ChatTests.ClickLink(Dialog, "(다운로드)")
@@ -269,7 +270,16 @@ Public Class FileTransferTests
 
             Lee.WaitFrame("BG", Function(F) F(2) = "5")
             Assert.Contains("파일 다운로드를 취소 했습니다.", ChatTests.Transcript(Dialog))
+
+            ' A receive folder that is not there stops the next download the same way, with a message.
+            UI(Sub() EnvironmentInfo.FileReceivePath = Path.Combine(Path.GetTempPath(), "missing" & Guid.NewGuid.ToString("N")))
+            Dim Missing As Form_Dialog = Offer(Lee, FileName, 2)
+            UILater(Sub() ChatTests.ClickLink(Missing, "(다운로드)"))
+            MainWindowTests.CloseMessageBox()
+            Lee.WaitFrame("BG", Function(F) F(2) = "5" AndAlso F(6) = "2")
+            Assert.Contains("파일 다운로드를 취소 했습니다.", ChatTests.Transcript(Missing))
         Finally
+            UI(Sub() EnvironmentInfo.FileReceivePath = ReceivePath)
             ChatTests.CloseDialogs()
             Lee.Close()
         End Try

@@ -233,7 +233,8 @@ Partial Public Class Form_Dialog
                 '소켓 리스트 나를 리스트 Dictionary
 
             Catch ex As Exception
-
+                RichTextBox_LinkClicked(sender, New LinkClickedEventArgs(Chr(1) & "C" & Mid(ReceiveString, 2)))
+                ShowMessageBox("코어 메신저", ex.Message, True)
             End Try
             'B + 숫자     (숫자 : 파일 번호)(파일 다운로드 시작)
 
@@ -627,7 +628,8 @@ Partial Public Class Form_Dialog
                 '소켓 리스트 나를 리스트 Dictionary
 
             Catch ex As Exception
-
+                RichTextBox_LinkClicked(sender, New LinkClickedEventArgs(Chr(1) & "C" & Mid(ReceiveString, 2)))
+                ShowMessageBox("코어 메신저", ex.Message, True)
             End Try
             'H + 숫자     (숫자 : 파일 번호)(다른이름으로 저장 클릭)
 
