@@ -122,6 +122,7 @@ Partial Public Class Form_Dialog
                     ' j holds the byte count actually read, which is less than 16 KB only for the
                     ' last chunk. The loop below reuses j as an index.
                     j = FileSendInfoList(i).FileStream.Read(Buffer, 0, Buffer.Length)
+                    Dim ReadEndPosition As Long = FileSendInfoList(i).FileStream.Position
 
                     FileData = Convert.ToBase64String(Buffer, 0, j)
 
@@ -161,7 +162,7 @@ Partial Public Class Form_Dialog
                     ' The end of file is judged by where the shared stream stands after this read,
                     ' so the recipient whose request covered the last bytes is the one marked
                     ' complete.
-                    If FileSendInfoList(i).FileStream.Position >= FileSendInfoList(i).FileSize Then
+                    If ReadEndPosition >= FileSendInfoList(i).FileSize Then
 
                         ' Looks up the requesting user before that user's entry is updated.
                         TempUserInfo = GetUserInfo(SplitData(1))
@@ -224,7 +225,7 @@ Partial Public Class Form_Dialog
                     RichTextBox.SelectionStart = FileSendInfoList(i).EventIndex
                     RichTextBox.SelectionLength = 26
                     RichTextBox.SelectionFont = New System.Drawing.Font("굴림", 9)
-                    RichTextBox.SelectedText = "파일 전송을 완료 했습니다.           "
+                    RichTextBox.SelectedText = "파일 전송중 오류가 발생 했습니다.       "
 
                     TextBox.Focus()
 
