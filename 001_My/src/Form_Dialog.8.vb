@@ -55,10 +55,10 @@ Partial Class Form_Dialog
     Private Sub MainMenu_내대화명설정_Click(sender As Object, e As EventArgs) Handles MainMenu_내대화명설정.Click
         If Form_Setting.Visible = False Then
             Form_Setting.TabControl1.SelectTab(2)
+            ' The nickname box is made the active control before the modal settings form opens, so
+            ' it has focus while the form is shown.
+            Form_Setting.ActiveControl = Form_Setting.MyNickNameText
             Form_Setting.ShowDialog(Me)
-            ' ShowDialog is modal, so this Focus call only runs after the settings form has been
-            ' closed.
-            Form_Setting.MyNickNameText.Focus()
             TextBox.Focus()
         End If
     End Sub
@@ -149,8 +149,7 @@ Partial Class Form_Dialog
                 For Each TempString In Lines
 
                     ' Rescans the current line from the start after each removal, always checking
-                    ' for A first and then B through G, until no token remains or a token ran to
-                    ' the end of the line.
+                    ' for A first and then B through G, until no token remains.
                     Do While 1 = 1
                         ' For example, "Hi " & ChrW(1) & "A12 there" finds the tail ChrW(1) & "A12
                         ' there". The space is at position 5 of that tail, so the token is ChrW(1)
@@ -169,9 +168,9 @@ Partial Class Form_Dialog
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
                                 ' With no space after it, the token runs to the end of the line,
-                                ' so the whole tail is deleted and scanning of this line stops
-                                ' without checking the remaining letters.
-                                Exit Do
+                                ' so the whole tail is deleted and the scan restarts with the A
+                                ' check.
+                                Continue Do
                             End If
                             ' Restarts the scan with the A check, since the line has changed.
                             Continue Do
@@ -188,7 +187,7 @@ Partial Class Form_Dialog
                             Else
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
-                                Exit Do
+                                Continue Do
                             End If
                             Continue Do
                         End If
@@ -202,7 +201,7 @@ Partial Class Form_Dialog
                             Else
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
-                                Exit Do
+                                Continue Do
                             End If
                             Continue Do
                         End If
@@ -216,7 +215,7 @@ Partial Class Form_Dialog
                             Else
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
-                                Exit Do
+                                Continue Do
                             End If
                             Continue Do
                         End If
@@ -230,7 +229,7 @@ Partial Class Form_Dialog
                             Else
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
-                                Exit Do
+                                Continue Do
                             End If
                             Continue Do
                         End If
@@ -244,7 +243,7 @@ Partial Class Form_Dialog
                             Else
                                 '찾은 부분 시작값을 지워준다.
                                 TempString = Replace(TempString, StartCode, "")
-                                Exit Do
+                                Continue Do
                             End If
                             Continue Do
                         End If
