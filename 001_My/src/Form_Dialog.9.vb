@@ -60,7 +60,7 @@ Partial Public Class Form_Dialog
         ' CreateGraphics output is not kept; Panel1_Paint redraws it.
         Dim g As Graphics = PictureBox_Encoding.CreateGraphics()
         Dim bg As New Bitmap(69, 16)
-        ' pen1 and pen2 are used for the track lines only and are not disposed here.
+        ' pen1 and pen2 are used for the track lines only and are disposed at the end.
         Dim pen1 As New Drawing.Pen(Color.FromArgb(170, 170, 170))
         Dim pen2 As New Drawing.Pen(Color.FromArgb(240, 240, 240))
         Dim bufg As Graphics = Graphics.FromImage(bg)
@@ -76,6 +76,8 @@ Partial Public Class Form_Dialog
         g.Dispose()
         bg.Dispose()
         bufg.Dispose()
+        pen1.Dispose()
+        pen2.Dispose()
         ' Drawing and applying the opacity happen in one call, so the thumb and the form's real
         ' opacity always match.
         Me.Opacity = Value
