@@ -203,13 +203,13 @@ Partial Public Class Form_Main
                             ' Invalid Base64 or bytes that are not an image throw here and fall
                             ' through to the Catch.
                             Dim bytes As Byte() = Convert.FromBase64String(DataArray(7))
-                            Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream(bytes)
-                            Dim images As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                            Using ms As System.IO.MemoryStream = New System.IO.MemoryStream(bytes)
+                            Using images As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
                             ' The photo is redrawn onto a bitmap the size of the picture box. The
                             ' box then holds a bitmap with its own pixels, independent of the
                             ' decoded image.
                             Dim bm As Bitmap = New Bitmap(.ProfileImage.Width, .ProfileImage.Height)
-                            Dim g As Graphics = Graphics.FromImage(bm)
+                            Using g As Graphics = Graphics.FromImage(bm)
                             ' A white background shows through any transparent areas of the photo.
                             g.Clear(Color.White)
                             g.InterpolationMode = InterpolationMode.HighQualityBicubic
@@ -219,7 +219,9 @@ Partial Public Class Form_Main
                             ' from leaving a light line along the edges.
                             g.DrawImage(images, New Rectangle(-1, -1, .ProfileImage.Width + 1, .ProfileImage.Height + 1), New Rectangle(0, 0, images.Width, images.Height), GraphicsUnit.Pixel)
                             .ProfileImage.Image = bm
-                            g.Dispose()
+                            End Using
+                            End Using
+                            End Using
                         Else
                             .ProfileImage.Visible = True
                             .ProfileImage.Image = Resource_Messenger.프로필_내사진
