@@ -35,9 +35,9 @@ Partial Public Class Form_Main
         ' shown and whether a line break goes before the user's own status line.
         Dim IsOther As Boolean
 
-        ' Any exception inside is caught by the empty Catch at the end. A failure part way through
-        ' ends the call silently, and entries already added to UserDialogList or UserSocketList
-        ' stay in place.
+        ' Any exception inside is caught by the Catch at the end. A failure part way through drops
+        ' a new window that was registered but not yet shown and reports the error, while entries
+        ' already added to UserSocketList stay in place.
         Try
             'TreeView를 구한다.
             If CompanyTree.Visible Then
@@ -692,8 +692,14 @@ Partial Public Class Form_Main
                     End If
                 End If
             End If
-        Catch
-
+        Catch ex As Exception
+            If DialogID <> Guid.Empty AndAlso UserDialogList.ContainsKey(DialogID.ToString & "-" & MyInfo.LoginID) Then
+                If Not DialogForm.Visible Then
+                    UserDialogList.Remove(DialogID.ToString & "-" & MyInfo.LoginID)
+                    DialogForm.Dispose()
+                End If
+            End If
+            ShowMessageBox("코어 메신저", "대화창을 여는 중 오류가 발생 했습니다.", True)
         End Try
 
     End Sub
