@@ -98,7 +98,7 @@ Partial Public Class Form_Main
     Private Sub ResultMemoDownFileData(ByVal ResultCode As String, ByVal Data As String)
         Dim MemoReceiveForm As Form_MemoReceive
         ' Mirrors ResultMemoFileData for downloads: ResultCode is passed on unchanged so
-        ' FileDataWrite decides per code, and errors are swallowed the same way.
+        ' FileDataWrite decides per code, and errors are reported with a message.
         Dim TempDataArray() As String = Split(Data, Chr(2))
 
         Try
@@ -111,6 +111,7 @@ Partial Public Class Form_Main
                 End If
             Next MemoReceiveForm
         Catch
+            ShowMessageBox("코어 메신저", "쪽지 파일 다운로드 처리 중 오류가 발생 했습니다.", True)
         End Try
 
     End Sub
@@ -266,6 +267,8 @@ Partial Public Class Form_Main
                 Catch
                     ' Any exception in the own-label, tree or dialog steps ends the handler here
                     ' with this message, and the remaining updates are not made.
+                    CompanyTree.EndUpdate()
+                    PrivateTree.EndUpdate()
                     ShowMessageBox("코어 메신저", "대화명 변경 처리 중 오류가 발생 했습니다.", True)
                 End Try
         End Select
