@@ -319,7 +319,7 @@ Partial Public Class Form_Main
     ''' <summary>
     ''' Routes a remote-control signal. Field 0 selects the action and field 3 is the key of the
     ''' target chat in UserDialogList. The whole unsplit Data is passed on to the methods that take
-    ''' it. Exceptions are swallowed without any notice.
+    ''' it. Exceptions are reported in a message box.
     ''' </summary>
     Private Sub ResultRemoteControlMessage(ByVal ResultCode As String, ByVal Data As String)
         Dim TempData() As String
@@ -373,13 +373,14 @@ Partial Public Class Form_Main
 
                     End Select
                 Catch ex As Exception
+                    ShowMessageBox("코어 메신저", "원격제어 신호 처리 중 오류가 발생 했습니다.", True)
                 End Try
         End Select
     End Sub
     ''' <summary>
     ''' Video-call counterpart of ResultRemoteControlMessage. It uses the same field layout and
     ''' actions 1 to 4 against the chat keyed by field 3. Actions 5 and 6 reach the video window
-    ''' only if its default instance already exists. Errors are silently ignored.
+    ''' only if its default instance already exists. Errors are reported in a message box.
     ''' </summary>
     Private Sub ResultVideoAudioMessage(ByVal ResultCode As String, ByVal Data As String)
         Dim TempData() As String
@@ -424,6 +425,7 @@ Partial Public Class Form_Main
                             End If
                     End Select
                 Catch ex As Exception
+                    ShowMessageBox("코어 메신저", "화상채팅 신호 처리 중 오류가 발생 했습니다.", True)
                 End Try
         End Select
     End Sub
