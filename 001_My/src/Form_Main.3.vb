@@ -372,6 +372,8 @@ Partial Public Class Form_Main
                 e.CancelEdit = True
                 PrivateTree.LabelEdit = False
             End If
+        Else
+            PrivateTree.LabelEdit = False
         End If
     End Sub
 
@@ -483,9 +485,9 @@ Partial Public Class Form_Main
                             End If
                         End If
                     Next
-                    ' As with removal, the batch is confirmed and sent only when at least two
-                    ' users qualified, one send per queued command.
-                    If Cnt > 1 Then
+                    ' The batch is confirmed and sent when at least one user qualified, one send
+                    ' per queued command.
+                    If Cnt >= 1 Then
                         If ShowQuestionBox("코어 메신저", Name & " 님 외에 " & Cnt - 1 & " 명을\n" & UinfoG.LoginName & " 그룹에 추가합니다.", False) = True Then
                             For Each Element In Split(SendData, Chr(127))
                                 If Element <> "" Then
