@@ -138,6 +138,7 @@ Partial Public Class Form_Main
         Dim TreeNode As TreeNode
         If CompanyTree.SelectedNodes.Count > 0 Then
             UserinGroup = ""
+            DragTreeNode = Nothing
             For Each TreeNode In CompanyTree.SelectedNodes
                 MyInfo = CType(TreeNode.Tag, UserInfoType)
                 Select Case Mid(MyInfo.LoginID, 1, 1)
