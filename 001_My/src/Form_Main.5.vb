@@ -79,6 +79,23 @@ Partial Public Class Form_Main
 
                 Me.PopupMenu_프로필.Enabled = True
             End If
+        Else
+            Me.PopupMenu_쪽지보내기.Text = "쪽지 보내기(&M)"
+            Me.PopupMenu_대화하기.Text = "대화 하기(&D)"
+            Me.PopupMenu_파일보내기.Text = "파일 보내기(&F)"
+
+            Me.MainMenu_친구삭제.Enabled = False
+            Me.MainMenu_그룹이름변경.Enabled = False
+            Me.MainMenu_그룹삭제.Enabled = False
+
+            Me.PopupMenu_쪽지보내기.Enabled = False
+            Me.PopupMenu_친구삭제.Enabled = False
+            Me.PopupMenu_그룹이름변경.Enabled = False
+            Me.PopupMenu_그룹삭제.Enabled = False
+            Me.PopupMenu_대화하기.Enabled = False
+            Me.PopupMenu_파일보내기.Enabled = False
+
+            Me.PopupMenu_프로필.Enabled = False
         End If
 
         If e.Button = MouseButtons.Right Then
@@ -395,7 +412,7 @@ Partial Public Class Form_Main
 #Region " 대화창 -> 리사이즈 "
 
     Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If Me.WindowFormState = True Then
+        If Me.WindowFormState = True AndAlso Me.WindowState = FormWindowState.Normal Then
             Me.WindowFormState = False
             Me.PictureBox_Max.Image = Resource_Messenger.최대화1
             Me.ToolTip.SetToolTip(Me.PictureBox_Max, "크게")
