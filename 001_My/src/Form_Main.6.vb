@@ -307,6 +307,9 @@ Partial Public Class Form_Main
                                 If arrLocalIP.Length = 2 Then
                                     UserInfo.PrivateUserIP = arrLocalIP(0)
                                     UserInfo.PrivateUserPort = arrLocalIP(1)
+                                Else
+                                    UserInfo.PrivateUserIP = Nothing
+                                    UserInfo.PrivateUserPort = Nothing
                                 End If
 
                                 Select Case EnvironmentInfo.UserViewType
@@ -775,6 +778,8 @@ Partial Public Class Form_Main
 
 
                     Catch
+
+                        CompanyTree.EndUpdate()
 
                         LogoutProcess()
 
