@@ -162,6 +162,9 @@ Partial Public Class Form_Main
                             If TemporaryUserIP.Length = 2 Then
                                 TargetUserInfo.PrivateUserIP = TemporaryUserIP(0)
                                 TargetUserInfo.PrivateUserPort = TemporaryUserIP(1)
+                            Else
+                                TargetUserInfo.PrivateUserIP = Nothing
+                                TargetUserInfo.PrivateUserPort = Nothing
                             End If
 
                             ' The node text follows the user's view setting, with position, ID or
@@ -577,7 +580,9 @@ Partial Public Class Form_Main
 
                     PrivateTree.EndUpdate()
                 Catch
-
+                    CompanyTree.EndUpdate()
+                    PrivateTree.EndUpdate()
+                    Call ShowMessageBox("코어 메신저", "전체 사용자 정보 처리를 실패 했습니다.", True)
                 End Try
             ' Code 2 means a database query failure, which is shown to the user in a message box.
             Case "2" '데이터베이스 조회 오류
