@@ -192,7 +192,10 @@ Partial Public Class Form_Main
             End If
 
             '모든 대화창에 대한 처리(나의 상태변경으로 인한 대화창 경고문 출력처리 및 그외 처리)
-            For Each UserDialog As Form_Dialog In UserDialogList.Values
+            Dim Dialogs(UserDialogList.Count - 1) As Form_Dialog
+            UserDialogList.Values.CopyTo(Dialogs, 0)
+            For Each UserDialog As Form_Dialog In Dialogs
+                If UserDialog.IsDisposed Then Continue For
                 With UserDialog
                     ' DialogType 0 is handled as a personal chat and 1 as a group chat. Windows
                     ' with any other DialogType are left untouched by this loop.
@@ -595,8 +598,8 @@ Partial Public Class Form_Main
     ''' <summary>
     ''' Runs the steps that follow a successful login: it saves the login settings, enables the
     ''' menus, sets the online state, shows the name and photo, starts the timers and plays the
-    ''' login sound. Everything sits in one Try with an empty Catch, so an exception at any step,
-    ''' such as a bad photo string, silently skips all later steps, including the timers.
+    ''' login sound. Everything sits in one Try with an empty Catch, so an exception at any step
+    ''' silently skips all later steps, including the timers. A bad photo string skips only the photo.
     ''' </summary>
     Private Sub LogInProcess()
         Try
@@ -646,6 +649,7 @@ Partial Public Class Form_Main
 
             '나의 사진
             If MyInfo.PhotoImage <> "" Then
+                Try
 
                 Dim UserImage As Bitmap
                 Dim bytes As Byte()
@@ -659,7 +663,7 @@ Partial Public Class Form_Main
                 MyImage.Region = Nothing
 
                 ' PhotoImage holds Base64 text. Invalid text throws a FormatException, which the
-                ' empty Catch swallows, ending the rest of the login steps.
+                ' Catch around the photo swallows, so only the photo is skipped.
                 bytes = System.Convert.FromBase64String(MyInfo.PhotoImage)
 
                 'MemoryStream에 복호화된 바이트 배열 불러오기
@@ -681,6 +685,10 @@ Partial Public Class Form_Main
                 Canvas.DrawImage(MemoryImage, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(1, 1, MemoryImage.Width, MemoryImage.Height), GraphicsUnit.Pixel)
                 MyImage.Image = UserImage
                 Canvas.Dispose()
+                MemoryImage.Dispose()
+                Memory.Dispose()
+                Catch
+                End Try
 
             End If
 
