@@ -31,14 +31,17 @@ Partial Public Class Form_MemoBox
 
         ' The whole cell is filled first because default painting is turned off below; without it
         ' the old pixels would show through.
-        g.FillRectangle(New SolidBrush(backgroudColor), e.CellBounds)
+        Using backBrush As New SolidBrush(backgroudColor)
+            g.FillRectangle(backBrush, e.CellBounds)
+        End Using
         Select Case e.ColumnIndex
             Case 0
-                Dim image1 As Bitmap = ImageList1.Images(3)
-                ' Pure white pixels become transparent so the icon takes on the selected or normal
-                ' background behind it.
-                image1.MakeTransparent(Color.FromArgb(255, 255, 255))
-                g.DrawImage(image1, (x + 4), (y + 4), 16, 16)
+                Using image1 As Bitmap = ImageList1.Images(3)
+                    ' Pure white pixels become transparent so the icon takes on the selected or normal
+                    ' background behind it.
+                    image1.MakeTransparent(Color.FromArgb(255, 255, 255))
+                    g.DrawImage(image1, (x + 4), (y + 4), 16, 16)
+                End Using
             Case 1
                 If SelectionFlag Then
                     ' EndEllipsis cuts text that is wider than w and adds an ellipsis;
@@ -67,6 +70,7 @@ Partial Public Class Form_MemoBox
                     TextRenderer.DrawText(e.Graphics, Format((DialogDate), "dddd") & " ", fnt, New Rectangle(x, y + h + 12, w, h), Color.Gray, TextFormatFlags.Right Or TextFormatFlags.PreserveGraphicsClipping)
                 End If
         End Select
+        fnt.Dispose()
         ' Marks the cell as drawn so the grid skips its own painting and keeps what was drawn
         ' above.
         e.Handled = True
@@ -90,16 +94,19 @@ Partial Public Class Form_MemoBox
         Dim w As Integer = e.CellBounds.Width - (e.CellStyle.Padding.Left + e.CellStyle.Padding.Right)
         Dim h As Integer = e.CellStyle.Padding.Top + e.CellStyle.Padding.Bottom + 12
 
-        g.FillRectangle(New SolidBrush(backgroudColor), e.CellBounds)
+        Using backBrush As New SolidBrush(backgroudColor)
+            g.FillRectangle(backBrush, e.CellBounds)
+        End Using
         Select Case e.ColumnIndex
             Case 0
                 ' Rows with any other ReadCheck value get only the background fill in column 0, so
                 ' the icon marks ReadCheck 0 rows alone.
                 If ReceiveMemoList.Item(e.RowIndex).ReadCheck = 0 Then
-                    Dim image1 As Bitmap = CType(IIf(ReceiveMemoList.Item(e.RowIndex).ReadCheck = 0, ImageList1.Images(4), ImageList1.Images(5)), Bitmap)
-                    image1.MakeTransparent(Color.FromArgb(255, 255, 255))
-                    ' Drawn at 18 by 18 pixels, 4 pixels in from the padded corner.
-                    g.DrawImage(image1, (x + 4), (y + 4), 18, 18)
+                    Using image1 As Bitmap = CType(If(ReceiveMemoList.Item(e.RowIndex).ReadCheck = 0, ImageList1.Images(4), ImageList1.Images(5)), Bitmap)
+                        image1.MakeTransparent(Color.FromArgb(255, 255, 255))
+                        ' Drawn at 18 by 18 pixels, 4 pixels in from the padded corner.
+                        g.DrawImage(image1, (x + 4), (y + 4), 18, 18)
+                    End Using
                 End If
             Case 1
                 ' Selected rows draw the sender and title in white; other rows draw the sender in
@@ -127,6 +134,7 @@ Partial Public Class Form_MemoBox
                     TextRenderer.DrawText(e.Graphics, Format((ReceiveTime), "dddd") & " ", fnt, New Rectangle(x, y + h + 12, w, h), Color.Gray, TextFormatFlags.Right Or TextFormatFlags.PreserveGraphicsClipping)
                 End If
         End Select
+        fnt.Dispose()
         e.Handled = True
     End Sub
 
@@ -148,13 +156,16 @@ Partial Public Class Form_MemoBox
         Dim w As Integer = e.CellBounds.Width - (e.CellStyle.Padding.Left + e.CellStyle.Padding.Right)
         Dim h As Integer = e.CellStyle.Padding.Top + e.CellStyle.Padding.Bottom + 12
 
-        g.FillRectangle(New SolidBrush(backgroudColor), e.CellBounds)
+        Using backBrush As New SolidBrush(backgroudColor)
+            g.FillRectangle(backBrush, e.CellBounds)
+        End Using
         Select Case e.ColumnIndex
             Case 0
                 If SendMemoList.Item(e.RowIndex).ReadCheck = 0 Then
-                    Dim image1 As Bitmap = CType(IIf(SendMemoList.Item(e.RowIndex).ReadCheck = 0, ImageList1.Images(4), ImageList1.Images(5)), Bitmap)
-                    image1.MakeTransparent(Color.FromArgb(255, 255, 255))
-                    g.DrawImage(image1, (x + 4), (y + 4), 18, 18)
+                    Using image1 As Bitmap = CType(If(SendMemoList.Item(e.RowIndex).ReadCheck = 0, ImageList1.Images(4), ImageList1.Images(5)), Bitmap)
+                        image1.MakeTransparent(Color.FromArgb(255, 255, 255))
+                        g.DrawImage(image1, (x + 4), (y + 4), 18, 18)
+                    End Using
                 End If
             Case 1
                 If SelectionFlag Then
@@ -178,6 +189,7 @@ Partial Public Class Form_MemoBox
                     TextRenderer.DrawText(e.Graphics, Format((ReceiveTime), "dddd") & " ", fnt, New Rectangle(x, y + h + 12, w, h), Color.Gray, TextFormatFlags.Right Or TextFormatFlags.PreserveGraphicsClipping)
                 End If
         End Select
+        fnt.Dispose()
         e.Handled = True
     End Sub
 
