@@ -46,6 +46,14 @@ Public Class Form_MemoReceive
         End Try
 
         Try
+            If MemoFileIndex >= 1 AndAlso MemoFileIndex <= UBound(MemoFileList) AndAlso MemoFileList(MemoFileIndex).FileStream IsNot Nothing Then
+                MemoFileList(MemoFileIndex).FileStream.Close()
+                MemoFileList(MemoFileIndex).FileStream = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+
+        Try
             MemoReceiveList.Remove(Me)
         Catch ex As Exception
         End Try
@@ -899,7 +907,8 @@ Public Class Form_MemoReceive
 
         If MemoFileIndex <= UBound(MemoFileList) Then
 
-            ' An exception while setting up the first file ends the method without a message.
+            ' An exception while setting up the first file ends the download, unlocks the controls
+            ' and shows a message.
             Try
 
                 Me.Label_File.Text = MemoFileList(MemoFileIndex).FileName
@@ -931,6 +940,12 @@ Public Class Form_MemoReceive
                 Form_Main.Socket.SendData(SendString)
 
             Catch ex As Exception
+                Me.Panel1.Visible = False
+                MemoDownFlag = False
+                Me.Panel2.Enabled = True
+                Me.LinkLabel6.Enabled = True
+                Me.PictureBox_Download.Enabled = True
+                ShowMessageBox("코어 메신저", "첨부 파일 다운로드를 할 수 없습니다.", True)
             End Try
 
         End If
