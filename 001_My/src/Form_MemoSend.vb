@@ -81,6 +81,8 @@ Public Class Form_MemoSend
         ' Sends one message per file from 1 up to MemoFileIndex, with the note id and bare file
         ' name. With three files and the second in flight, two messages go out; after a finished
         ' upload, or when nothing was sent, the index is 0 and nothing is sent.
+        If MemoFileIndex > 0 AndAlso MemoFileList(MemoFileIndex).FileStream IsNot Nothing Then MemoFileList(MemoFileIndex).FileStream.Close()
+
         For i As Integer = 1 To MemoFileIndex
             ' Mid from InStrRev + 1 keeps the text after the last path separator: "C:\docs\a.txt"
             ' gives "a.txt" ("/home/a.txt" on Linux); a name with no separator is kept whole.
@@ -210,7 +212,7 @@ Public Class Form_MemoSend
     ''' Handles one reply for the file at MemoFileIndex. Data split on Chr(2) gives fields 0 to 2;
     ''' field 2 is the byte offset to read from, and all three are echoed back with the chunk.
     ''' ResultCode "1" sends up to 16384 bytes from that offset; any other code sends nothing and
-    ''' abandons the current file. Errors are swallowed.
+    ''' abandons the current file. An error reports the failure and closes the window.
     ''' </summary>
     Sub MemoFileDataSend(ByVal ResultCode As String, ByVal Data As String)
         Dim SendString As String
@@ -286,6 +288,8 @@ Public Class Form_MemoSend
             End If
 
         Catch
+            ShowMessageBox("코어 메신저", "첨부 파일 전송에 실패했습니다.", True)
+            Me.Close()
         End Try
     End Sub
 
@@ -718,6 +722,7 @@ Public Class Form_MemoSend
         Dim br As New SolidBrush(Color.FromArgb(253, 232, 182))
         g.FillRectangle(br, 0, 0, Panel3.Width, Panel3.Height)
         ControlPaint.DrawBorder(g, Panel3.ClientRectangle, Color.FromArgb(200, 200, 200), ButtonBorderStyle.Solid)
+        br.Dispose()
         g.Dispose()
     End Sub
 
@@ -727,6 +732,7 @@ Public Class Form_MemoSend
         Dim br As New SolidBrush(Color.FromArgb(253, 232, 182))
         g.FillRectangle(br, 0, 0, Panel3.Width, Panel3.Height)
         ControlPaint.DrawBorder(g, Panel3.ClientRectangle, Color.FromArgb(200, 200, 200), ButtonBorderStyle.Solid)
+        br.Dispose()
         g.Dispose()
     End Sub
 
