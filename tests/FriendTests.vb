@@ -200,6 +200,15 @@ Public Class FriendTests
                Press(Setting.Button5)
            End Sub)
         Assert.Equal(2, UI(Function() Setting.DataGridView1.Rows.Count))
+        ' A link typed after removing the second row is added, and the first row stays as it was.
+        UI(Sub()
+               Setting.DataGridView1.CurrentCell = Setting.DataGridView1.Rows(1).Cells(0)
+               Press(Setting.Button7)
+               Setting.LinkText.Text = "지울 링크"
+               Setting.LinkURLText.Text = "http://127.0.0.1/old"
+               Press(Setting.Button5)
+           End Sub)
+        Assert.Equal(New String() {"사내 도구", "지울 링크"}, UI(Function() TempLinkList.Select(Function(Item) Item.Name).ToArray))
         ' Edit the first row, remove the second, as clicks on the rows select them.
         UI(Sub()
                Setting.DataGridView1.CurrentCell = Setting.DataGridView1.Rows(0).Cells(0)

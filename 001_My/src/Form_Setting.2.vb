@@ -181,7 +181,9 @@ Partial Public Class Form_Setting
         Dim CellWidth As Integer = e.CellBounds.Width - (e.CellStyle.Padding.Left + e.CellStyle.Padding.Right)
         Dim CellHeight As Integer = e.CellStyle.Padding.Top + e.CellStyle.Padding.Bottom + 12
 
-        g.FillRectangle(New SolidBrush(CellBackColor), e.CellBounds)
+        Using CellBrush As New SolidBrush(CellBackColor)
+            g.FillRectangle(CellBrush, e.CellBounds)
+        End Using
         ' Column 0 shows the entry's Name and column 1 its URL; any other column gets only the
         ' background fill. Text is white on a selected cell and black otherwise.
         Select Case e.ColumnIndex
@@ -198,6 +200,7 @@ Partial Public Class Form_Setting
                     TextRenderer.DrawText(e.Graphics, TempLinkList(e.RowIndex).URL, CellFont, New Rectangle(CellX, CellY + 5, CellWidth, CellHeight), Color.Black, TextFormatFlags.EndEllipsis Or TextFormatFlags.PreserveGraphicsClipping)
                 End If
         End Select
+        CellFont.Dispose()
 
         ' Handled tells the grid the cell is fully painted; without it, the grid would draw its
         ' own cell content over the custom text.
@@ -276,6 +279,8 @@ Partial Public Class Form_Setting
         If DataGridView1.SelectedRows.Count = 0 Then Exit Sub
 
         TempLinkList.RemoveAt(DataGridView1.CurrentRow.Index)
+        DataGridView1.ClearSelection()
+        DataGridView1.Refresh()
         LinkText.Text = ""
         LinkURLText.Text = ""
         LinkText.Focus()
