@@ -392,6 +392,7 @@ Partial Public Class Form_Setting
 
         Catch ex As Exception
 
+            ShowMessageBox("코어 메신저", ex.Message, True)
         End Try
     End Sub
 
