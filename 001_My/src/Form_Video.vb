@@ -60,7 +60,7 @@ Partial Public Class Form_Video
 
                 Me.Timestamp = BitConverter.ToInt32(New Byte() {Data(7), Data(6), Data(5), Data(4)}, 0)
 
-                Me.SourceId = BitConverter.ToInt32(New Byte() {Data(8), Data(9), Data(10), Data(11)}, 0)
+                Me.SourceId = BitConverter.ToInt32(New Byte() {Data(11), Data(10), Data(9), Data(8)}, 0)
 
                 ' When the packet is exactly header-sized, ReDim with upper bound -1 makes an
                 ' empty array rather than Nothing, so PlayVoice still passes it on.
@@ -160,6 +160,7 @@ Partial Public Class Form_Video
 
         Private GCWaveInHandleBuffers As System.Runtime.InteropServices.GCHandle()
         Private GCWaveInHandleHeaderArray As System.Runtime.InteropServices.GCHandle
+        Private GCWaveInHandle As System.Runtime.InteropServices.GCHandle
 
         ''' <summary>
         ''' Only the header from the latest DATA message is kept. When the thread wakes, it reads
@@ -303,7 +304,7 @@ Partial Public Class Form_Video
                         Return False
                     End If
 
-                    GCHandle.Alloc(hWaveIn, GCHandleType.Pinned)
+                    Me.GCWaveInHandle = GCHandle.Alloc(hWaveIn, GCHandleType.Pinned)
                 End If
             End If
 
@@ -315,8 +316,8 @@ Partial Public Class Form_Video
         ''' <summary>
         ''' Rejects an empty name and the no-device name without touching any state. Returns True
         ''' only when opening, preparing the headers and waveInStart all succeed. Returns False if
-        ''' the recorder has already started or if any exception is thrown. Stopped is cleared only
-        ''' after the thread has been launched.
+        ''' the recorder has already started or if any exception is thrown. Stopped is cleared
+        ''' before the thread is launched.
         ''' </summary>
         Public Function Start(ByVal WaveInDeviceName As String) As Boolean
             Try
@@ -340,8 +341,8 @@ Partial Public Class Form_Video
                                 If MM = Module_Sound.MMRESULT.MMSYSERR_NOERROR Then
                                     IsWaveInStarted = True
 
-                                    StartThreadRecording()
                                     Me.Stopped = False
+                                    StartThreadRecording()
                                     Return True
                                 Else
                                     Return False
@@ -435,6 +436,9 @@ Partial Public Class Form_Video
                     IsWaveInOpened = False
                     AutoResetEventDataRecorded.Set()
                     FreeWaveInHeaders()
+                    If Me.GCWaveInHandle.IsAllocated Then
+                        Me.GCWaveInHandle.Free()
+                    End If
                     Me.hWaveIn = System.IntPtr.Zero
             End Select
         End Sub
@@ -529,6 +533,7 @@ Partial Public Class Form_Video
         ''' </summary>
         Private GCWaveOutHandleBuffers As System.Runtime.InteropServices.GCHandle()
         Private GCWaveOutHandleHeaderArray As System.Runtime.InteropServices.GCHandle
+        Private GCWaveOutHandle As System.Runtime.InteropServices.GCHandle
 
         Private DelegateWaveOutProc As Module_Sound.DelegateWaveOutProc
         Private ThreadPlayWaveOut As System.Threading.Thread
@@ -666,7 +671,7 @@ Partial Public Class Form_Video
                         Return False
                     End If
 
-                    Dim GCHandleWaveOutHandle As GCHandle = GCHandle.Alloc(hWaveOut, GCHandleType.Pinned)
+                    Me.GCWaveOutHandle = GCHandle.Alloc(hWaveOut, GCHandleType.Pinned)
                 End If
             End If
 
@@ -696,9 +701,9 @@ Partial Public Class Form_Video
 
                         If OpenWaveOut() Then
                             If CreateWaveOutHeaders() Then
-                                Me.StartThreadPlayWaveOut()
-
                                 Me.IsClosed = False
+
+                                Me.StartThreadPlayWaveOut()
 
                                 Return True
                             End If
@@ -880,6 +885,10 @@ Partial Public Class Form_Video
                     Me.AutoResetEventDataPlayed.Set()
 
                     FreeWaveOutHeaders()
+
+                    If Me.GCWaveOutHandle.IsAllocated Then
+                        Me.GCWaveOutHandle.Free()
+                    End If
 
                     Me.hWaveOut = System.IntPtr.Zero
             End Select
