@@ -276,6 +276,7 @@ Module Module_Main
                 .Description_Label2.Text = PromptLines(1)
             End If
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -302,7 +303,9 @@ Module Module_Main
                 .Close_Button.Text = "취소"
             End If
             .ShowDialog()
-            Return .Result
+            ShowQuestionBox = .Result
+            .Dispose()
+            Return ShowQuestionBox
         End With
     End Function
 
@@ -737,7 +740,9 @@ Module Module_Main
                 WallPaper = ""
             End If
         Else
-            WallPaper = Registry.CurrentUser.CreateSubKey("Control Panel\Desktop").GetValue("Wallpaper")
+            Using DesktopKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Control Panel\Desktop")
+                WallPaper = DesktopKey.GetValue("Wallpaper")
+            End Using
             Try
                 SystemParametersInfo(20, 0, "", 1)
             Catch ex As Exception
