@@ -10,11 +10,13 @@ Module Module_Registry
     ''' </summary>
     Public Function ReadRegKey(ByVal KeyString As String, ByVal KeyName As String, ByVal DefaultValue As Object) As Object
         Try
-            ReadRegKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).GetValue(KeyName)
-            If ReadRegKey Is Nothing Then
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).SetValue(KeyName, DefaultValue)
-                ReadRegKey = DefaultValue
-            End If
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString)
+                ReadRegKey = Key.GetValue(KeyName)
+                If ReadRegKey Is Nothing Then
+                    Key.SetValue(KeyName, DefaultValue)
+                    ReadRegKey = DefaultValue
+                End If
+            End Using
             Microsoft.Win32.Registry.CurrentUser.Close()
         Catch
             ReadRegKey = DefaultValue
@@ -23,7 +25,9 @@ Module Module_Registry
 
     Public Function WriteRegKey(ByVal KeyString As String, ByVal KeyName As String, ByVal KeyValue As Object) As Boolean
         Try
-            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString).SetValue(KeyName, KeyValue)
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(KeyString)
+                Key.SetValue(KeyName, KeyValue)
+            End Using
             Microsoft.Win32.Registry.CurrentUser.Close()
             Return True
         Catch
@@ -34,7 +38,9 @@ Module Module_Registry
     Public Function DeleteRegKey(ByVal KeyString As String, ByVal KeyName As String) As Boolean
         Try
             ' Returns False when the subkey or the value is absent.
-            Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KeyString, True).DeleteValue(KeyName)
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(KeyString, True)
+                Key.DeleteValue(KeyName)
+            End Using
             Microsoft.Win32.Registry.CurrentUser.Close()
             Return True
         Catch
