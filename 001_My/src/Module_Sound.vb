@@ -175,7 +175,7 @@ Module Module_Sound
     ''' <summary>
     ''' Each mu-law byte becomes one frame of NewByteLen bytes, with the decoded value copied into
     ''' every channel in BitConverter byte order. Example: 100 bytes at 16-bit stereo give 4-byte
-    ''' frames, 400 bytes in all. At 8 bits only the low byte is kept. Other bit and channel
+    ''' frames, 400 bytes in all. At 8 bits the high byte is kept, offset by 128. Other bit and channel
     ''' combinations leave zeros.
     ''' </summary>
     Public Function MulawToLinear(ByVal Bytes() As Byte, ByVal BitsPerSample As Integer, ByVal Channels As Integer) As Byte()
@@ -191,10 +191,10 @@ Module Module_Sound
                 Case 8
                     Select Case Channels
                         Case 1
-                            Ret(NI) = NewBytes(0)
+                            Ret(NI) = CByte((Val >> 8) + 128)
                         Case 2
-                            Ret(NI) = NewBytes(0)
-                            Ret((NI + 1)) = NewBytes(0)
+                            Ret(NI) = CByte((Val >> 8) + 128)
+                            Ret((NI + 1)) = CByte((Val >> 8) + 128)
                     End Select
                 Case 16
                     Select Case Channels
@@ -230,11 +230,11 @@ Module Module_Sound
                 Case 8
                     Select Case Channels
                         Case 1
-                            ' An 8-bit sample reaches Linear2uLaw as its unsigned value 0..255.
-                            Ret(I) = Linear2uLaw(Bytes(OI))
+                            ' An 8-bit sample is centered on 128 and scaled to 16 bits for Linear2uLaw.
+                            Ret(I) = Linear2uLaw((CInt(Bytes(OI)) - 128) << 8)
                             OI = (OI + 1)
                         Case 2
-                            Ret(I) = Linear2uLaw(Bytes(OI))
+                            Ret(I) = Linear2uLaw((CInt(Bytes(OI)) - 128) << 8)
                             OI = (OI + 2)
                     End Select
                 Case 16
