@@ -155,12 +155,14 @@ Public Class Form_Main
             ' The uninstall entry and the uninstall shortcut point to this copy and run it with
             ' "-uninstall".
             My.Computer.FileSystem.CopyFile(Application.ExecutablePath, My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & ".\Core Messenger\" & ExeFile, True)
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("DisplayIcon", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & ".\Core Messenger\" & ExeFile)
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("DisplayName", "코어 메신저")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("DisplayVersion", "2.1.0.0")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("Publisher", "Soltato")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("UninstallString", Chr(34) & My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & ".\Core Messenger\" & ExeFile & Chr(34) & " -uninstall")
-            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저").SetValue("URLInfoAbout", "www.soltato.example")
+            Using UninstallKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\코어 메신저")
+                UninstallKey.SetValue("DisplayIcon", My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & ".\Core Messenger\" & ExeFile)
+                UninstallKey.SetValue("DisplayName", "코어 메신저")
+                UninstallKey.SetValue("DisplayVersion", "2.1.0.0")
+                UninstallKey.SetValue("Publisher", "Soltato")
+                UninstallKey.SetValue("UninstallString", Chr(34) & My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & ".\Core Messenger\" & ExeFile & Chr(34) & " -uninstall")
+                UninstallKey.SetValue("URLInfoAbout", "www.soltato.example")
+            End Using
         Catch
         End Try
         Delay(300)
