@@ -520,7 +520,7 @@ Partial Public Class Form_Main
     Private Sub MainMenu_내대화명설정_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MainMenu_내대화명설정.Click, MiniPopupMenu_내대화명설정.Click
         If Not Form_Setting.Visible Then
             Form_Setting.TabControl1.SelectTab(2)
-            Form_Setting.MyNickNameText.Focus()
+            Form_Setting.ActiveControl = Form_Setting.MyNickNameText
             Form_Setting.ShowDialog(Me)
         End If
     End Sub
