@@ -521,6 +521,8 @@ Partial Public Class Form_Main
                 Catch
                     ' Any exception in the status handling stops the remaining updates and shows
                     ' one generic error box.
+                    CompanyTree.EndUpdate()
+                    PrivateTree.EndUpdate()
                     ShowMessageBox("코어 메신저", "상태 변경 처리 중 오류가 발생 했습니다.", True)
                 End Try
         End Select
