@@ -321,7 +321,7 @@ Public Class Form_Control
 
     Private Sub Form_Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim MakeGraphics As Graphics
-        If WindowFormState = True Then
+        If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
             ToolTip.SetToolTip(PictureBox_Max, "크게")

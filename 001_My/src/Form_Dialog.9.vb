@@ -12,9 +12,9 @@ Partial Public Class Form_Dialog
                             ByVal sender As System.Object, _
                             ByVal e As System.EventArgs) _
                         Handles Me.Resize
-        ' The flag is set outside this handler; any resize clears it and puts the max button's
-        ' image and tooltip back to the "크게" state.
-        If WindowFormState Then
+        ' The flag is set outside this handler; any resize to the normal state clears it and puts
+        ' the max button's image and tooltip back to the "크게" state.
+        If WindowFormState AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
             ToolTip1.SetToolTip(PictureBox_Max, "크게")

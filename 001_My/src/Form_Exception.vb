@@ -151,12 +151,12 @@ Public Class Form_Exception
     End Sub
 
     ''' <summary>
-    ''' Any resize while the flag is True means the form has left the maximized state by another
-    ''' route, so the button goes back to its maximize look. When the button itself restores the
-    ''' form, this runs first and the assignment after it repeats the same reset.
+    ''' A resize to the normal state while the flag is True means the form has left the maximized
+    ''' state by another route, so the button goes back to its maximize look. When the button itself
+    ''' restores the form, this runs first and the assignment after it repeats the same reset.
     ''' </summary>
     Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If (WindowFormState = True) Then
+        If (WindowFormState = True) AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
             Call ToolTip1.SetToolTip(PictureBox_Max, "크게")

@@ -426,12 +426,12 @@ Partial Public Class Form_MemoBox
     End Sub
 
     ''' <summary>
-    ''' Any resize while the flag is True counts as leaving the maximized state. For example,
-    ''' minimizing a window that the button maximized sets the flag to False and brings back the
-    ''' maximize image and the 크게 tooltip.
+    ''' A resize back to the normal state while the flag is True counts as leaving the maximized
+    ''' state. Minimizing a window that the button maximized keeps the flag, so it is still set
+    ''' when the window is restored.
     ''' </summary>
     Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If WindowFormState = True Then
+        If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
             ToolTip1.SetToolTip(PictureBox_Max, "크게")

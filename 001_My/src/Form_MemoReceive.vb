@@ -755,11 +755,11 @@ Public Class Form_MemoReceive
     End Sub
 
     ''' <summary>
-    ''' Any resize while the flag is True clears the flag and puts back the maximize image and
-    ''' tooltip.
+    ''' A resize back to the normal state while the flag is True clears the flag and puts back the
+    ''' maximize image and tooltip.
     ''' </summary>
     Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If WindowFormState = True Then
+        If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             Me.PictureBox_Max.Image = Resource_Messenger.최대화1
             Me.ToolTip1.SetToolTip(PictureBox_Max, "크게")

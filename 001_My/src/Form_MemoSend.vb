@@ -604,11 +604,11 @@ Public Class Form_MemoSend
 #Region "최대화 - 폼 크기가 변함에 따라 최대화 버튼 모양 변경하기"
 
     ''' <summary>
-    ''' Any resize while the flag is set, including minimizing, clears it and puts back the maximize
-    ''' image and tooltip.
+    ''' A resize back to the normal state while the flag is set clears it and puts back the maximize
+    ''' image and tooltip; minimizing keeps it.
     ''' </summary>
     Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        If WindowFormState = True Then
+        If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
             ToolTip1.SetToolTip(PictureBox_Max, "크게")
