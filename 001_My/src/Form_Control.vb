@@ -507,6 +507,8 @@ Public Class Form_Control
         MakeGraphics.Dispose()
         FinalBitmap.Dispose()
         GraphicsTemp.Dispose()
+        PenGrey.Dispose()
+        PenWhite.Dispose()
     End Sub
 #End Region
 
