@@ -56,6 +56,7 @@ Public Class Class_xSocket
     Public Sub Connect()
         Try
             SocketCloseFlag = False
+            TotalReceiveBufferSize = 0
 
             UserSocket = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
             UserSocket.BeginConnect(RemoteHost, RemotePort, AddressOf ConnectComplete, Nothing)
