@@ -1,4 +1,0 @@
-Partial Class Form_Setting
-    Inherits System.Windows.Forms.Form
-
-End Class
