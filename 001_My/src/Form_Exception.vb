@@ -129,8 +129,8 @@ Public Class Form_Exception
     End Sub
 
     ''' <summary>
-    ''' Setting WindowState raises Resize before the flag is updated, so the flag must be assigned
-    ''' after WindowState. If it were set to True first, Form_MemoBox_Resize would clear it at once.
+    ''' Setting WindowState raises Resize before the flag is updated, so the flag is assigned after
+    ''' WindowState.
     ''' </summary>
     Private Sub PictureBox_Max_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_Max.MouseUp
 
@@ -155,7 +155,7 @@ Public Class Form_Exception
     ''' state by another route, so the button goes back to its maximize look. When the button itself
     ''' restores the form, this runs first and the assignment after it repeats the same reset.
     ''' </summary>
-    Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Form_Exception_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If (WindowFormState = True) AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
