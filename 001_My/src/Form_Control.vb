@@ -319,7 +319,7 @@ Public Class Form_Control
     End Sub
 #End Region
 
-    Private Sub Form_Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Form_Control_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim MakeGraphics As Graphics
         If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False

@@ -8,7 +8,7 @@ Partial Public Class Form_Dialog
 
 #Region "쪽지 창 크기 조절"
 
-    Private Sub Form_MemoBox_Resize( _
+    Private Sub Form_Dialog_Resize( _
                             ByVal sender As System.Object, _
                             ByVal e As System.EventArgs) _
                         Handles Me.Resize

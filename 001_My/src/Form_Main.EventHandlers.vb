@@ -411,7 +411,7 @@ Partial Public Class Form_Main
 
 #Region " 대화창 -> 리사이즈 "
 
-    Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Form_Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Me.WindowFormState = True AndAlso Me.WindowState = FormWindowState.Normal Then
             Me.WindowFormState = False
             Me.PictureBox_Max.Image = Resource_Messenger.최대화1

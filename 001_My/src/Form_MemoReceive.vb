@@ -758,7 +758,7 @@ Public Class Form_MemoReceive
     ''' A resize back to the normal state while the flag is True clears the flag and puts back the
     ''' maximize image and tooltip.
     ''' </summary>
-    Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub Form_MemoReceive_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             Me.PictureBox_Max.Image = Resource_Messenger.최대화1

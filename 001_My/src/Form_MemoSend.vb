@@ -607,7 +607,7 @@ Public Class Form_MemoSend
     ''' A resize back to the normal state while the flag is set clears it and puts back the maximize
     ''' image and tooltip; minimizing keeps it.
     ''' </summary>
-    Private Sub Form_MemoBox_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub Form_MemoSend_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         If WindowFormState = True AndAlso WindowState = FormWindowState.Normal Then
             WindowFormState = False
             PictureBox_Max.Image = Resource_Messenger.최대화1
