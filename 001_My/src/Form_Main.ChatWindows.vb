@@ -623,16 +623,16 @@ Partial Public Class Form_Main
                         ' The length test skips the empty element that Split leaves at the end.
                         ' Each peer goes into DialogUserList and gets a shared UserSocketList
                         ' entry and connection if it lacks one, as on the one-to-one path.
-                        For Each 리스트달콩 As String In Field
-                            If 리스트달콩 IsNot Nothing Then
-                                If 리스트달콩.Length > 0 Then
+                        For Each MemberID As String In Field
+                            If MemberID IsNot Nothing Then
+                                If MemberID.Length > 0 Then
                                     With DialogForm
-                                        .DialogUserList.Add(리스트달콩, Nothing)
-                                        If Not Socket.UserSocketList.ContainsKey(리스트달콩) Then
-                                            Socket.UserSocketList.Add(리스트달콩, New Class_User)
+                                        .DialogUserList.Add(MemberID, Nothing)
+                                        If Not Socket.UserSocketList.ContainsKey(MemberID) Then
+                                            Socket.UserSocketList.Add(MemberID, New Class_User)
                                         End If
-                                        If Not Socket.UserSocketList(리스트달콩).IsConnect Then
-                                            Socket.UserSocketList(리스트달콩).Connect(Socket, 리스트달콩)
+                                        If Not Socket.UserSocketList(MemberID).IsConnect Then
+                                            Socket.UserSocketList(MemberID).Connect(Socket, MemberID)
                                         End If
                                     End With
                                 End If
