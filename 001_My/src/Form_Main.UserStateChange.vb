@@ -10,7 +10,7 @@ Partial Public Class Form_Main
     ''' &amp; vbStx &amp; "2" marks user u01 as away.
     ''' </summary>
     Private Sub ResultUserStateChange(ByVal ResultCode As String, ByVal Data As String)
-        Dim FindFolder As TreeNode = Nothing
+        Dim UserNode As TreeNode = Nothing
         Dim Temp As String = Nothing
         Dim MemberInfo As UserInfoType
         Dim UpperGroup As UserInfoType
@@ -32,8 +32,8 @@ Partial Public Class Form_Main
                     ' prefix. An unknown user skips straight to the login count and the personal
                     ' tree.
                     If CompanyTreeNodeList.ContainsKey("U" & SplitData(0)) = True Then
-                        FindFolder = CompanyTreeNodeList.Item("U" & SplitData(0))
-                        MemberInfo = FindFolder.Tag
+                        UserNode = CompanyTreeNodeList.Item("U" & SplitData(0))
+                        MemberInfo = UserNode.Tag
 
                         ' Address and port are only present, and only stored, when the new state
                         ' is "1"; other states keep the last known values.
@@ -69,8 +69,8 @@ Partial Public Class Form_Main
 
                         ' The icon index is the state plus two, so state 0 uses index 2 and state
                         ' 6 uses index 8.
-                        FindFolder.ImageIndex = MemberInfo.LoginState + 2
-                        FindFolder.SelectedImageIndex = MemberInfo.LoginState + 2
+                        UserNode.ImageIndex = MemberInfo.LoginState + 2
+                        UserNode.SelectedImageIndex = MemberInfo.LoginState + 2
 
                         ' State 0 gets no suffix. Values outside 0 to 6 match no case and leave
                         ' StateText as it was.
@@ -95,14 +95,14 @@ Partial Public Class Form_Main
                         ' "[P] N (K) [자리비움]". A blank or whitespace-only nickname drops the
                         ' parentheses.
                         If Trim(MemberInfo.NickName) <> "" Then
-                            FindFolder.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " (" & MemberInfo.NickName & ") " & StateText
+                            UserNode.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " (" & MemberInfo.NickName & ") " & StateText
                         Else
-                            FindFolder.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " " & StateText
+                            UserNode.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " " & StateText
                         End If
 
                         ' Writes MemberInfo back into the node's Tag so that later reads of the
                         ' Tag see the new state and label fields.
-                        FindFolder.Tag = MemberInfo
+                        UserNode.Tag = MemberInfo
 
                         ' When TreeViewUserType is False, a group lists only online members: a
                         ' user who comes online is re-attached to CompanyGroupNode and the group
@@ -110,17 +110,17 @@ Partial Public Class Form_Main
                         ' nodes stay where they are and only the icon and text change.
                         If MemberInfo.LoginState <> 0 Then
                             If TreeViewUserType = False Then
-                                If MemberInfo.CompanyGroupNode.Nodes.Contains(FindFolder) = False Then
-                                    MemberInfo.CompanyGroupNode.Nodes.Add(FindFolder)
+                                If MemberInfo.CompanyGroupNode.Nodes.Contains(UserNode) = False Then
+                                    MemberInfo.CompanyGroupNode.Nodes.Add(UserNode)
                                     ' Parent is read after Add, so it is the group node the user
                                     ' was just attached to.
-                                    FindFolder.Parent.ExpandAll()
+                                    UserNode.Parent.ExpandAll()
                                 End If
                             End If
                         Else
                             If TreeViewUserType = False Then
-                                If MemberInfo.CompanyGroupNode.Nodes.Contains(FindFolder) = True Then
-                                    MemberInfo.CompanyGroupNode.Nodes.Remove(FindFolder)
+                                If MemberInfo.CompanyGroupNode.Nodes.Contains(UserNode) = True Then
+                                    MemberInfo.CompanyGroupNode.Nodes.Remove(UserNode)
                                 End If
                             End If
                         End If
@@ -136,15 +136,15 @@ Partial Public Class Form_Main
                     ' Scans every personal node instead of using a keyed lookup and does not stop
                     ' at the first hit, so each personal node for this user is updated. The ID
                     ' test requires the "U" prefix, so group entries are never matched.
-                    For Each FindFolder In PrivateTreeNodeList
-                        MemberInfo = FindFolder.Tag
+                    For Each UserNode In PrivateTreeNodeList
+                        MemberInfo = UserNode.Tag
                         If Mid(MemberInfo.LoginID, 1, 1) = "U" And Mid(MemberInfo.LoginID, 2) = SplitData(0) Then
                             ' Only the state is copied here; IP and port are not updated on
                             ' personal entries.
                             MemberInfo.LoginState = SplitData(1)
 
-                            FindFolder.ImageIndex = MemberInfo.LoginState + 2
-                            FindFolder.SelectedImageIndex = MemberInfo.LoginState + 2
+                            UserNode.ImageIndex = MemberInfo.LoginState + 2
+                            UserNode.SelectedImageIndex = MemberInfo.LoginState + 2
 
                             Select Case MemberInfo.LoginState
                                 Case 0
@@ -164,20 +164,20 @@ Partial Public Class Form_Main
                             End Select
 
                             If Trim(MemberInfo.NickName) <> "" Then
-                                FindFolder.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " (" & MemberInfo.NickName & ") " & StateText
+                                UserNode.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " (" & MemberInfo.NickName & ") " & StateText
                             Else
-                                FindFolder.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " " & StateText
+                                UserNode.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " " & StateText
                             End If
 
-                            FindFolder.Tag = MemberInfo
+                            UserNode.Tag = MemberInfo
 
                             ' Online branch: re-attach the node under PrivateGroupNode if needed,
                             ' then recount the node's current parent group.
                             If MemberInfo.LoginState <> 0 Then
                                 If TreeViewUserType = False Then
-                                    If MemberInfo.PrivateGroupNode.Nodes.Contains(FindFolder) = False Then
-                                        MemberInfo.PrivateGroupNode.Nodes.Add(FindFolder)
-                                        FindFolder.Parent.ExpandAll()
+                                    If MemberInfo.PrivateGroupNode.Nodes.Contains(UserNode) = False Then
+                                        MemberInfo.PrivateGroupNode.Nodes.Add(UserNode)
+                                        UserNode.Parent.ExpandAll()
                                     End If
                                 End If
 
@@ -187,18 +187,18 @@ Partial Public Class Form_Main
                                 ' LoginName is X. Any exception, such as a node with no Parent, is
                                 ' swallowed so the remaining personal nodes are still processed.
                                 Try
-                                    UpperGroup = FindFolder.Parent.Tag
+                                    UpperGroup = UserNode.Parent.Tag
                                     UpperGroup.TotalCount = 0
                                     UpperGroup.LoginCount = 0
 
-                                    Dim So_FindFolder As TreeNode
-                                    Dim So_MemberInfo As UserInfoType
+                                    Dim ChildNode As TreeNode
+                                    Dim ChildInfo As UserInfoType
 
-                                    For Each So_FindFolder In FindFolder.Parent.Nodes
-                                        So_MemberInfo = So_FindFolder.Tag
+                                    For Each ChildNode In UserNode.Parent.Nodes
+                                        ChildInfo = ChildNode.Tag
                                         UpperGroup.TotalCount += 1
 
-                                        If So_MemberInfo.LoginState > 0 Then
+                                        If ChildInfo.LoginState > 0 Then
                                             UpperGroup.LoginCount += 1
                                         End If
                                     Next
@@ -206,42 +206,42 @@ Partial Public Class Form_Main
                                     ' A group with no children shows its bare name without a
                                     ' count.
                                     If UpperGroup.TotalCount > 0 Then
-                                        FindFolder.Parent.Text = UpperGroup.LoginName & " (" & UpperGroup.LoginCount & "/" & UpperGroup.TotalCount & ")"
+                                        UserNode.Parent.Text = UpperGroup.LoginName & " (" & UpperGroup.LoginCount & "/" & UpperGroup.TotalCount & ")"
                                     Else
-                                        FindFolder.Parent.Text = UpperGroup.LoginName
+                                        UserNode.Parent.Text = UpperGroup.LoginName
                                     End If
 
-                                    FindFolder.Parent.Tag = UpperGroup
+                                    UserNode.Parent.Tag = UpperGroup
                                 Catch
                                 End Try
                             Else
                                 ' Offline branch: the same recount, but the node may first be
                                 ' removed from its group.
                                 Try
-                                    UpperGroup = FindFolder.Parent.Tag
+                                    UpperGroup = UserNode.Parent.Tag
                                     UpperGroup.TotalCount = 0
                                     UpperGroup.LoginCount = 0
 
-                                    Dim So_FindFolder As TreeNode
-                                    Dim So_MemberInfo As UserInfoType
+                                    Dim ChildNode As TreeNode
+                                    Dim ChildInfo As UserInfoType
 
                                     ' The parent is captured before Remove because a removed
                                     ' TreeNode has no Parent. Example: a group of 3 with 1 other
                                     ' member online shows "(1/2)" after removal, or "(1/3)" when
                                     ' TreeViewUserType is True and the node stays.
-                                    Dim Folder As TreeNode = FindFolder.Parent
+                                    Dim Folder As TreeNode = UserNode.Parent
 
                                     If TreeViewUserType = False Then
-                                        If MemberInfo.PrivateGroupNode.Nodes.Contains(FindFolder) = True Then
-                                            MemberInfo.PrivateGroupNode.Nodes.Remove(FindFolder)
+                                        If MemberInfo.PrivateGroupNode.Nodes.Contains(UserNode) = True Then
+                                            MemberInfo.PrivateGroupNode.Nodes.Remove(UserNode)
                                         End If
                                     End If
 
-                                    For Each So_FindFolder In Folder.Nodes
-                                        So_MemberInfo = So_FindFolder.Tag
+                                    For Each ChildNode In Folder.Nodes
+                                        ChildInfo = ChildNode.Tag
                                         UpperGroup.TotalCount += 1
 
-                                        If So_MemberInfo.LoginState > 0 Then
+                                        If ChildInfo.LoginState > 0 Then
                                             UpperGroup.LoginCount += 1
                                         End If
                                     Next
