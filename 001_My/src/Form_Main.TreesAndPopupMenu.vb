@@ -8,12 +8,12 @@ Partial Public Class Form_Main
         Dim TargetNode As TreeNode
         Dim MoveInfo As UserInfoType
         Dim NewNode As TreeNode
-        Dim ND As UserInfoType
+        Dim GroupInfo As UserInfoType
         Dim SourceInfo As UserInfoType
         Dim DragInfo As UserInfoType
-        Dim UserNode As TreeNode
-        Dim MyInfo As UserInfoType
-        Dim MyNode As TreeNode
+        Dim SourceGroupNode As TreeNode
+        Dim UserInfo As UserInfoType
+        Dim DraggedNode As TreeNode
         Dim TargetPoint As Point
         Dim TargetInfo As UserInfoType
         Dim ChildNode As TreeNode
@@ -25,19 +25,19 @@ Partial Public Class Form_Main
             If DragTreeNode Is Nothing Then Exit Sub
             TargetInfo = CType(TargetNode.Tag, UserInfoType)
             If (Mid(TargetInfo.LoginID, 1, 1) <> "G") Then Exit Sub
-            MyNode = DragTreeNode
-            DragInfo = CType(MyNode.Tag, UserInfoType)
+            DraggedNode = DragTreeNode
+            DragInfo = CType(DraggedNode.Tag, UserInfoType)
 
             ' 대상그룹에 같은 사용자가 있는지 체크한다.
             For Each ChildNode In TargetNode.Nodes
-                MyInfo = CType(ChildNode.Tag, UserInfoType)
-                If (MyInfo.LoginID = DragInfo.LoginID) Then Exit Sub
+                UserInfo = CType(ChildNode.Tag, UserInfoType)
+                If (UserInfo.LoginID = DragInfo.LoginID) Then Exit Sub
             Next
 
             '드레그 앤 드롭으로 이동
-            UserNode = MyNode.Parent
-            MyInfo = CType(MyNode.Tag, UserInfoType)
-            Select Case MyInfo.LoginState
+            SourceGroupNode = DraggedNode.Parent
+            UserInfo = CType(DraggedNode.Tag, UserInfoType)
+            Select Case UserInfo.LoginState
                 Case 0
                     MyStateMessage = ""
                 Case 1
@@ -53,54 +53,54 @@ Partial Public Class Form_Main
                 Case 6
                     MyStateMessage = "[외근 중]"
             End Select
-            If (MyInfo.NickName = "") Then
-                NewNode = TargetNode.Nodes.Add("[" & MyInfo.Position & "] " & MyInfo.LoginName & " " & MyStateMessage)
+            If (UserInfo.NickName = "") Then
+                NewNode = TargetNode.Nodes.Add("[" & UserInfo.Position & "] " & UserInfo.LoginName & " " & MyStateMessage)
             Else
-                NewNode = TargetNode.Nodes.Add("[" & MyInfo.Position & "] " & MyInfo.LoginName & " (" & MyInfo.NickName & ") " & MyStateMessage)
+                NewNode = TargetNode.Nodes.Add("[" & UserInfo.Position & "] " & UserInfo.LoginName & " (" & UserInfo.NickName & ") " & MyStateMessage)
             End If
             With NewNode
-                .Tag = MyInfo
-                .ImageIndex = MyInfo.LoginState + 2
-                .SelectedImageIndex = MyInfo.LoginState + 2
+                .Tag = UserInfo
+                .ImageIndex = UserInfo.LoginState + 2
+                .SelectedImageIndex = UserInfo.LoginState + 2
             End With
             ' 기존그룹에서 이동할 사용자를 삭제하고
-            MyNode.Remove()
+            DraggedNode.Remove()
             ' 대상그룹에 추가
-            PrivateTreeNodeList.Remove(MyNode)
+            PrivateTreeNodeList.Remove(DraggedNode)
             PrivateTreeNodeList.Add(NewNode)
-            SourceInfo = CType(UserNode.Tag, UserInfoType)
+            SourceInfo = CType(SourceGroupNode.Tag, UserInfoType)
             MoveInfo = CType(NewNode.Tag, UserInfoType)
 
             TargetNode.ExpandAll()
             ' 이전그룹의 사용자인원을 체크해서 타이틀을 바꾸어준다
-            ND = CType(UserNode.Tag, UserInfoType)
-            ND.TotalCount = 0
-            ND.LoginCount = 0
-            For Each ChildNode In UserNode.Nodes
+            GroupInfo = CType(SourceGroupNode.Tag, UserInfoType)
+            GroupInfo.TotalCount = 0
+            GroupInfo.LoginCount = 0
+            For Each ChildNode In SourceGroupNode.Nodes
                 NodeInfo = CType(ChildNode.Tag, UserInfoType)
-                ND.TotalCount = ND.TotalCount + 1
-                If (NodeInfo.LoginState > 0) Then ND.LoginCount = ND.LoginCount + 1
+                GroupInfo.TotalCount = GroupInfo.TotalCount + 1
+                If (NodeInfo.LoginState > 0) Then GroupInfo.LoginCount = GroupInfo.LoginCount + 1
             Next
-            If (ND.TotalCount > 0) Then
-                UserNode.Text = ND.LoginName & " (" & ND.LoginCount & "/" & ND.TotalCount & ")"
+            If (GroupInfo.TotalCount > 0) Then
+                SourceGroupNode.Text = GroupInfo.LoginName & " (" & GroupInfo.LoginCount & "/" & GroupInfo.TotalCount & ")"
             Else
-                UserNode.Text = ND.LoginName
+                SourceGroupNode.Text = GroupInfo.LoginName
             End If
-            UserNode.Tag = ND
-            ND = CType(TargetNode.Tag, UserInfoType)
-            ND.TotalCount = 0
-            ND.LoginCount = 0
+            SourceGroupNode.Tag = GroupInfo
+            GroupInfo = CType(TargetNode.Tag, UserInfoType)
+            GroupInfo.TotalCount = 0
+            GroupInfo.LoginCount = 0
             For Each ChildNode In TargetNode.Nodes
                 NodeInfo = CType(ChildNode.Tag, UserInfoType)
-                ND.TotalCount = ND.TotalCount + 1
-                If (NodeInfo.LoginState > 0) Then ND.LoginCount = ND.LoginCount + 1
+                GroupInfo.TotalCount = GroupInfo.TotalCount + 1
+                If (NodeInfo.LoginState > 0) Then GroupInfo.LoginCount = GroupInfo.LoginCount + 1
             Next
-            If (ND.TotalCount > 0) Then
-                TargetNode.Text = ND.LoginName & " (" & ND.LoginCount & "/" & ND.TotalCount & ")"
+            If (GroupInfo.TotalCount > 0) Then
+                TargetNode.Text = GroupInfo.LoginName & " (" & GroupInfo.LoginCount & "/" & GroupInfo.TotalCount & ")"
             Else
-                TargetNode.Text = ND.LoginName
+                TargetNode.Text = GroupInfo.LoginName
             End If
-            TargetNode.Tag = ND
+            TargetNode.Tag = GroupInfo
 
             ' 서버에 이동을 알린다.
             MyStateMessage = "AP" & Mid(SourceInfo.LoginID, 2) & Chr(2) & Mid(MoveInfo.LoginID, 2) & Chr(2) & Mid(TargetInfo.LoginID, 2)
@@ -134,18 +134,18 @@ Partial Public Class Form_Main
 
     Private Sub CompanyTree_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles CompanyTree.ItemDrag
         '드레그 시작
-        Dim MyInfo As UserInfoType
+        Dim NodeInfo As UserInfoType
         Dim TreeNode As TreeNode
         If CompanyTree.SelectedNodes.Count > 0 Then
             UserinGroup = ""
             DragTreeNode = Nothing
             For Each TreeNode In CompanyTree.SelectedNodes
-                MyInfo = CType(TreeNode.Tag, UserInfoType)
-                Select Case Mid(MyInfo.LoginID, 1, 1)
+                NodeInfo = CType(TreeNode.Tag, UserInfoType)
+                Select Case Mid(NodeInfo.LoginID, 1, 1)
                     Case "G"
                         UserListInGroup(TreeNode)
                     Case "U"
-                        UserinGroup = UserinGroup & Mid(MyInfo.LoginID, 2) & Chr(3)
+                        UserinGroup = UserinGroup & Mid(NodeInfo.LoginID, 2) & Chr(3)
                 End Select
             Next
             DoDragDrop(UserinGroup, DragDropEffects.Move)
@@ -154,18 +154,18 @@ Partial Public Class Form_Main
 
     Private Sub PrivateTree_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles PrivateTree.ItemDrag
         '드레그 시작
-        Dim MyInfo As UserInfoType
+        Dim NodeInfo As UserInfoType
         Dim TreeNode As TreeNode
         If PrivateTree.SelectedNodes.Count > 0 Then
             UserinGroup = ""
             For Each TreeNode In PrivateTree.SelectedNodes
-                MyInfo = CType(TreeNode.Tag, UserInfoType)
-                Select Case Mid(MyInfo.LoginID, 1, 1)
+                NodeInfo = CType(TreeNode.Tag, UserInfoType)
+                Select Case Mid(NodeInfo.LoginID, 1, 1)
                     Case "G"
                         UserListInGroup(TreeNode)
                         DragTreeNode = Nothing
                     Case "U"
-                        UserinGroup = UserinGroup & Mid(MyInfo.LoginID, 2) & Chr(3)
+                        UserinGroup = UserinGroup & Mid(NodeInfo.LoginID, 2) & Chr(3)
                         If PrivateTree.SelectedNodes.Count = 1 Then
                             DragTreeNode = CType(e.Item, TreeNode)
                         Else
@@ -194,13 +194,13 @@ Partial Public Class Form_Main
 
     Private Sub PopupMenu_그룹이름변경_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupMenu_그룹이름변경.Click
         ' 그룹이름 변경
-        Dim MyInfo As UserInfoType
+        Dim NodeInfo As UserInfoType
         If PrivateTree.SelectedNode IsNot Nothing Then
-            MyInfo = CType(PrivateTree.SelectedNode.Tag, UserInfoType)
-            If (Mid(MyInfo.LoginID, 1, 1) = "G") Then
+            NodeInfo = CType(PrivateTree.SelectedNode.Tag, UserInfoType)
+            If (Mid(NodeInfo.LoginID, 1, 1) = "G") Then
                 PrivateTree.LabelEdit = True
                 If (Not PrivateTree.SelectedNode.IsEditing) Then
-                    PrivateTree.SelectedNode.Text = MyInfo.LoginName
+                    PrivateTree.SelectedNode.Text = NodeInfo.LoginName
                     PrivateTree.SelectedNode.BeginEdit()
                 End If
             End If
@@ -209,13 +209,13 @@ Partial Public Class Form_Main
 
     Private Sub PopupMenu_그룹삭제_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupMenu_그룹삭제.Click
         ' 그룹 삭제
-        Dim MyInfo As UserInfoType
+        Dim NodeInfo As UserInfoType
         Dim MyStateMessage As String
         If PrivateTree.SelectedNode IsNot Nothing Then
-            MyInfo = CType(PrivateTree.SelectedNode.Tag, UserInfoType)
-            If (Mid(MyInfo.LoginID, 1, 1) = "G") Then
-                If ShowQuestionBox("코어 메신저", "" & MyInfo.LoginName & "\n그룹을 목록에서 삭제합니다.", False) = True Then
-                    MyStateMessage = "AK" & Mid(MyInfo.LoginID, 2)
+            NodeInfo = CType(PrivateTree.SelectedNode.Tag, UserInfoType)
+            If (Mid(NodeInfo.LoginID, 1, 1) = "G") Then
+                If ShowQuestionBox("코어 메신저", "" & NodeInfo.LoginName & "\n그룹을 목록에서 삭제합니다.", False) = True Then
+                    MyStateMessage = "AK" & Mid(NodeInfo.LoginID, 2)
                     Socket.SendData(MyStateMessage)
                 End If
             End If
@@ -413,7 +413,7 @@ Partial Public Class Form_Main
 
     Private Sub PopupMenu_프로필_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PopupMenu_프로필.Click
         '프로필 보기
-        Dim MyInfo As UserInfoType
+        Dim NodeInfo As UserInfoType
         Dim MyStateMessage As String
         Dim TreeNode As TreeNode
         Dim Etv As ExtensionTreeview
@@ -426,15 +426,15 @@ Partial Public Class Form_Main
         End If
         If TreeNode IsNot Nothing Then
             If Etv.SelectedNodes.Count = 1 Then
-                MyInfo = CType(TreeNode.Tag, UserInfoType)
-                If (Mid(MyInfo.LoginID, 1, 1) = "U") Then
-                    MyStateMessage = "AT" & Mid(MyInfo.LoginID, 2)
+                NodeInfo = CType(TreeNode.Tag, UserInfoType)
+                If (Mid(NodeInfo.LoginID, 1, 1) = "U") Then
+                    MyStateMessage = "AT" & Mid(NodeInfo.LoginID, 2)
                     Socket.SendData(MyStateMessage)
                 End If
             ElseIf Etv.SelectedNodes.Count > 1 Then
                 For Each TreeNode In Etv.SelectedNodes
-                    MyInfo = CType(TreeNode.Tag, UserInfoType)
-                    MyStateMessage = "AT" & Mid(MyInfo.LoginID, 2)
+                    NodeInfo = CType(TreeNode.Tag, UserInfoType)
+                    MyStateMessage = "AT" & Mid(NodeInfo.LoginID, 2)
                     Socket.SendData(MyStateMessage)
                 Next
             End If
