@@ -490,7 +490,7 @@ Public Class Form_MemoReceive
         Dim DialogCheck As Boolean
         Dim ChangeText As String
         Dim NewGuid As System.Guid
-        Dim OtherHD As Boolean
+        Dim IsOther As Boolean
 
 
         ' From here on, UserInfo.LoginID is always used from its second character onward, through
@@ -600,14 +600,14 @@ Public Class Form_MemoReceive
 
         DialogForm.PictureBox_UserInfo.Region = GetRegion(DialogForm.PictureBox_UserInfo.Image, True)
 
-        ' Any status other than Online writes a warning about the other user; OtherHD records that
+        ' Any status other than Online writes a warning about the other user; IsOther records that
         ' this line is already there.
         If UserInfo.LoginState <> LoginStateType.OnlineState Then
             DialogForm.UserOtherText.Text = "[" & UserInfo.Position & "] " & UserInfo.LoginName & " 님이 [" & ChangeText & "] 이므로 응답하지 않을 수 있습니다."
-            OtherHD = True
+            IsOther = True
         Else
             DialogForm.UserOtherText.Text = ""
-            OtherHD = False
+            IsOther = False
         End If
 
         DialogForm.UserOther.Refresh()
@@ -632,7 +632,7 @@ Public Class Form_MemoReceive
                     ChangeText = ""
             End Select
 
-            If OtherHD = True Then
+            If IsOther = True Then
                 DialogForm.UserOtherText.AppendText(vbCrLf)
             End If
 
@@ -650,7 +650,7 @@ Public Class Form_MemoReceive
             DialogForm.UserOther.Refresh()
             DialogForm.UserOtherText.Refresh()
 
-        ElseIf OtherHD = True Then
+        ElseIf IsOther = True Then
             DialogForm.UserOther.Visible = True
             DialogForm.UserOtherText.Visible = True
             DialogForm.RichTextBox.Top = 43

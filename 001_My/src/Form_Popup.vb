@@ -200,7 +200,7 @@ Selected:
         Dim StartDialogGuid As Guid
         Dim WasDialogStart As Boolean
         Dim StateText As String
-        Dim DNeedSeperate As Boolean
+        Dim IsOther As Boolean
 
         If UserInfo.LoginState = 0 Then Exit Sub
         If Mid(UserInfo.LoginID, 2) = MyInfo.LoginID Then Exit Sub
@@ -280,14 +280,14 @@ Selected:
 
             Dialog.PictureBox_UserInfo.Region = GetRegion(Dialog.PictureBox_UserInfo.Image, True)
 
-            ' The banner warns when the other user is not online. DNeedSeperate records this so
+            ' The banner warns when the other user is not online. IsOther records this so
             ' that the own-state line below gets a line break before it.
             If UserInfo.LoginState <> 1 Then
                 Dialog.UserOtherText.Text = "[" + UserInfo.Position + "] " + UserInfo.LoginName + " 님이 [" + StateText + "] 이므로 응답하지 않을 수 있습니다."
-                DNeedSeperate = True
+                IsOther = True
             Else
                 Dialog.UserOtherText.Text = ""
-                DNeedSeperate = False
+                IsOther = False
             End If
             Dialog.UserOther.Refresh()
             Dialog.UserOtherText.Refresh()
@@ -312,7 +312,7 @@ Selected:
                         StateText = ""
                 End Select
 
-                If DNeedSeperate = True Then Dialog.UserOtherText.AppendText(vbCrLf)
+                If IsOther = True Then Dialog.UserOtherText.AppendText(vbCrLf)
                 Dialog.UserOtherText.AppendText("회원님은 현재 [" + StateText + "] 으로 설정되어 있습니다.")
 
                 Dialog.UserOther.Visible = True
@@ -325,7 +325,7 @@ Selected:
                 Dialog.UserOtherText.Refresh()
                 Dialog.UserOtherText.BringToFront()
             Else
-                If DNeedSeperate = True Then
+                If IsOther = True Then
                     Dialog.UserOther.Visible = True
                     Dialog.UserOtherText.Visible = True
                     Dialog.RichTextBox.Top = 43
