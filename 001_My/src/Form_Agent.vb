@@ -65,7 +65,7 @@ Public Class Form_Agent
     End Sub
 
     Private Sub SocketConnectProcess()
-        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & IsExtendDestinationID)
+        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & ExtendDestinationID)
     End Sub
 
     '3 은 대기 소켓이 닫힌 것 (중계 서버로 옮길 때)
@@ -85,11 +85,11 @@ Public Class Form_Agent
         Select Case Command
             Case "AA"
                 RowData = Split(Message, Chr(2))
-                If IsExtendDestinationID <> RowData(0) Then
+                If ExtendDestinationID <> RowData(0) Then
                     Me.Close()
                     Exit Sub
                 End If
-                Dim UserInfo As UserInfoType = GetUserInfo(IsExtendDestinationID)
+                Dim UserInfo As UserInfoType = GetUserInfo(ExtendDestinationID)
                 Label_State.Text = "[" & UserInfo.Position & "] " & UserInfo.LoginName & " 님이 화면을 제어하고 있습니다."
                 DisplayWallPaper(False)
             Case "AC", "AG"
@@ -241,17 +241,17 @@ Public Class Form_Agent
         Label_State.Text = "원격제어 연결을 대기중 입니다."
         Socket.LocalPort = GetPortNo()
         Socket.Listen()
-        Form_Main.Socket.SendData("RB5" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2) & Socket.LocalPort)
+        Form_Main.Socket.SendData("RB5" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2) & Socket.LocalPort)
     End Sub
 
     Private Sub Form_Agent_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Form_Main.Socket.SendData("RB4" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2))
+        Form_Main.Socket.SendData("RB4" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2))
         Timer_Capture.Stop()
         Socket.Close()
         DisplayWallPaper(True)
         IsRemoteControl = False
-        IsExtendDestinationID = ""
-        IsExtendGuID = ""
+        ExtendDestinationID = ""
+        ExtendGuID = ""
 
         Me.Dispose()
     End Sub

@@ -50,7 +50,7 @@ Public Class Form_Control
     End Sub
 
     Private Sub SocketConnectProcess()
-        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & IsExtendDestinationID)
+        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & ExtendDestinationID)
     End Sub
 
     Private Sub SocketErrorProcess(ByVal CloseCode As Integer)
@@ -63,7 +63,7 @@ Public Class Form_Control
                     Socket.RemoteHost = MessengerServerIP
                     Socket.RemotePort = ExtraServicePortNo
                     Socket.Connect()
-                    Form_Main.Socket.SendData("RB6" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2))
+                    Form_Main.Socket.SendData("RB6" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2))
                 Else
                     Me.Close()
                 End If
@@ -81,7 +81,7 @@ Public Class Form_Control
         Select Case Command
             Case "AA"
                 RowData = Split(Message, Chr(2))
-                If IsExtendDestinationID <> RowData(0) Then
+                If ExtendDestinationID <> RowData(0) Then
                     Me.Close()
                     Exit Sub
                 End If
@@ -364,7 +364,7 @@ Public Class Form_Control
         ConnectMode = 0
         Label_State.Text = "대상 컴퓨터에 연결중 입니다."
         Socket.Close()
-        Socket.RemoteHost = GetUserInfo(IsExtendDestinationID).PrivateUserIP
+        Socket.RemoteHost = GetUserInfo(ExtendDestinationID).PrivateUserIP
         Socket.RemotePort = Values(4)
         Socket.Connect()
     End Sub
@@ -386,11 +386,11 @@ Public Class Form_Control
     End Sub
 
     Private Sub Form_Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Form_Main.Socket.SendData("RB4" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2))
+        Form_Main.Socket.SendData("RB4" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2))
         Socket.Close()
         IsRemoteControl = False
-        IsExtendDestinationID = ""
-        IsExtendGuID = ""
+        ExtendDestinationID = ""
+        ExtendGuID = ""
 
         Me.Dispose()
     End Sub

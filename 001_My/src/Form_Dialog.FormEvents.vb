@@ -246,9 +246,9 @@ Partial Public Class Form_Dialog
         If IsRemoteControlRequest = True Then Form_Main.Socket.SendData("RB1" & Chr(2) & MyInfo.LoginID & Chr(2) & DestinationID & Chr(2) & DialogGuid & Chr(2))
         If IsRemoteControlAccept = True Then Form_Main.Socket.SendData("RB3" & Chr(2) & MyInfo.LoginID & Chr(2) & DestinationID & Chr(2) & DialogGuid & Chr(2))
 
-        ' Sessions are only torn down when IsExtendGuID matches this dialog, so a remote-control
+        ' Sessions are only torn down when ExtendGuID matches this dialog, so a remote-control
         ' session owned by another dialog is left running.
-        If IsRemoteControl = True And IsExtendGuID = DialogGuid Then
+        If IsRemoteControl = True And ExtendGuID = DialogGuid Then
             IsRemoteControl = False
 
             ' Testing the m_ backing field avoids creating a default instance of the form just to
@@ -262,7 +262,7 @@ Partial Public Class Form_Dialog
         If IsVideoAudioAccept = True Then Form_Main.Socket.SendData("SB3" & Chr(2) & MyInfo.LoginID & Chr(2) & DestinationID & Chr(2) & DialogGuid & Chr(2))
 
         ' Same ownership check as for remote control: only this dialog's video session is closed.
-        If IsVideoAudio = True And IsExtendGuID = DialogGuid Then
+        If IsVideoAudio = True And ExtendGuID = DialogGuid Then
             IsVideoAudio = False
 
             If Not My.Forms.m_Form_Video Is Nothing Then Form_Video.Close()

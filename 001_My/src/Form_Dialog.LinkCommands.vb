@@ -685,10 +685,10 @@ Partial Public Class Form_Dialog
                     Me.IsRemoteControlAccept = False
 
                     '원격제어 아이디
-                    Module_Main.IsExtendDestinationID = Me.DestinationID
+                    Module_Main.ExtendDestinationID = Me.DestinationID
 
                     '원격제어 GuID
-                    Module_Main.IsExtendGuID = Me.DialogGuid
+                    Module_Main.ExtendGuID = Me.DialogGuid
 
                     '내 RichTextBox
                     With Me.RichTextBox
@@ -730,10 +730,10 @@ Partial Public Class Form_Dialog
                     Me.IsRemoteControlAccept = False
 
                     '원격제어 아이디
-                    Module_Main.IsExtendDestinationID = Me.DestinationID
+                    Module_Main.ExtendDestinationID = Me.DestinationID
 
                     '원격제어 GuID
-                    Module_Main.IsExtendGuID = Me.DialogGuid
+                    Module_Main.ExtendGuID = Me.DialogGuid
 
                     '내 RichTextBox
                     With Me.RichTextBox
@@ -876,10 +876,10 @@ Partial Public Class Form_Dialog
                     Me.IsVideoAudioAccept = False
 
                     '화상채팅 아이디
-                    Module_Main.IsExtendDestinationID = Me.DestinationID
+                    Module_Main.ExtendDestinationID = Me.DestinationID
 
                     '화상채팅 GuID
-                    Module_Main.IsExtendGuID = Me.DialogGuid
+                    Module_Main.ExtendGuID = Me.DialogGuid
 
                     '내 RichTextBox
                     With Me.RichTextBox
@@ -921,10 +921,10 @@ Partial Public Class Form_Dialog
                     Me.IsVideoAudioAccept = False
 
                     '화상채팅 아이디
-                    Module_Main.IsExtendDestinationID = Me.DestinationID
+                    Module_Main.ExtendDestinationID = Me.DestinationID
 
                     '화상채팅 GuID
-                    Module_Main.IsExtendGuID = Me.DialogGuid
+                    Module_Main.ExtendGuID = Me.DialogGuid
 
                     '내 RichTextBox
                     With Me.RichTextBox

@@ -695,7 +695,7 @@ Partial Public Class Form_Dialog
                 '서버로 전송해줄 데이터를 모아서, 뒤쪽 처리해준다
                 DisplayMessage = "RA" & DialogGuid & Chr(2) & MyInfo.LoginID & Chr(2)
 
-                IsExtendDestinationID = DestinationID
+                ExtendDestinationID = DestinationID
 
                 '상대 메시지 송출
                 For Each TempGuid As String In DialogUserList.Keys
@@ -784,7 +784,7 @@ Partial Public Class Form_Dialog
                 ' the RA remote-control request, with L as its cancel link.
                 DisplayMessage = "SA" & DialogGuid & Chr(2) & MyInfo.LoginID & Chr(2)
 
-                IsExtendDestinationID = DestinationID
+                ExtendDestinationID = DestinationID
 
                 '상대 메시지 송출
                 For Each TempGuid As String In DialogUserList.Keys

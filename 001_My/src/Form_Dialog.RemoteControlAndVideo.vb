@@ -204,8 +204,8 @@ Partial Public Class Form_Dialog
 
         ' The partner ID and dialog key are stored in shared fields, so the session is tied to
         ' this dialog.
-        IsExtendDestinationID = DestinationID
-        IsExtendGuID = DialogGuid
+        ExtendDestinationID = DestinationID
+        ExtendGuID = DialogGuid
 
         RichTextBox.SelectionStart = RemoteControlIndex
         ' Accept and reject replace 23 characters; the new text is 17 characters padded with 6
@@ -236,8 +236,8 @@ Partial Public Class Form_Dialog
         IsVideoAudioRequest = False
         IsVideoAudioAccept = False
 
-        IsExtendDestinationID = DestinationID
-        IsExtendGuID = DialogGuid
+        ExtendDestinationID = DestinationID
+        ExtendGuID = DialogGuid
 
         RichTextBox.SelectionStart = VideoAudioIndex
         RichTextBox.SelectionLength = 23

@@ -96,8 +96,8 @@ Partial Public Class Form_Main
             LoginPanel.Visible = True
             IsRemoteControl = False
             IsVideoAudio = False
-            IsExtendDestinationID = ""
-            IsExtendGuID = ""
+            ExtendDestinationID = ""
+            ExtendGuID = ""
             MainMenu_로그아웃.Enabled = False
             MainMenu_쪽지보관함열기.Enabled = False
             MainMenu_친구추가.Enabled = False

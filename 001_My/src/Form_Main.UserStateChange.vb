@@ -346,7 +346,7 @@ Partial Public Class Form_Main
                                         ' Pending remote-control and video requests in either
                                         ' direction are rejected or cancelled. An active session
                                         ' is disconnected only when this window's DialogGuid
-                                        ' equals IsExtendGuID, so sessions belonging to other
+                                        ' equals ExtendGuID, so sessions belonging to other
                                         ' windows are left running.
                                         If Dialog.IsRemoteControlRequest = True Then
                                             Dialog.RemoteControlReject("")
@@ -356,7 +356,7 @@ Partial Public Class Form_Main
                                             Dialog.RemoteControlRequestCancel("")
                                         End If
 
-                                        If IsRemoteControl = True And Dialog.DialogGuid = IsExtendGuID Then
+                                        If IsRemoteControl = True And Dialog.DialogGuid = ExtendGuID Then
                                             Dialog.RemoteControlDisConnect("")
                                         End If
 
@@ -368,7 +368,7 @@ Partial Public Class Form_Main
                                             Dialog.VideoAudioRequestCancel("")
                                         End If
 
-                                        If IsVideoAudio = True And Dialog.DialogGuid = IsExtendGuID Then
+                                        If IsVideoAudio = True And Dialog.DialogGuid = ExtendGuID Then
                                             Dialog.VideoAudioDisConnect("")
                                         End If
                                     Else

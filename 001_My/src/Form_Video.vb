@@ -1036,11 +1036,11 @@ Partial Public Class Form_Video
     ''' handshake: the user's own login ID, Chr(2), then the expected peer ID.
     ''' </summary>
     Private Sub SocketAcceptProcess()
-        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & IsExtendDestinationID)
+        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & ExtendDestinationID)
     End Sub
 
     Private Sub SocketConnectProcess()
-        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & IsExtendDestinationID)
+        Socket.SendData("AA" & MyInfo.LoginID & Chr(2) & ExtendDestinationID)
     End Sub
 
     ''' <summary>
@@ -1071,7 +1071,7 @@ Partial Public Class Form_Video
                             Socket.Connect()
                             ' The messenger server is told about the relay session with "SB6": own
                             ' ID, peer ID and GuID, each field followed by Chr(2).
-                            Form_Main.Socket.SendData("SB6" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2))
+                            Form_Main.Socket.SendData("SB6" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2))
                         Else
                             Me.Close()
                         End If
@@ -1100,7 +1100,7 @@ Partial Public Class Form_Video
                 SplitContent = Split(Content, Chr(2))
                 Destination = SplitContent(0)
                 '// 여기 10월 5일 12시 추가
-                If IsExtendDestinationID <> Destination Then
+                If ExtendDestinationID <> Destination Then
                     Me.Close()
                     Exit Sub
                 End If
@@ -1325,11 +1325,11 @@ Partial Public Class Form_Video
         Recorder.Stop()
         Player.Close()
         Camera.Stop()
-        Form_Main.Socket.SendData("SB4" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2))
+        Form_Main.Socket.SendData("SB4" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2))
         Socket.Close()
         IsVideoAudio = False
-        IsExtendDestinationID = ""
-        IsExtendGuID = ""
+        ExtendDestinationID = ""
+        ExtendGuID = ""
         Me.Dispose()
     End Sub
 
@@ -1379,7 +1379,7 @@ Partial Public Class Form_Video
         Label_State.Text = "대상 컴퓨터 연결을 대기중 입니다."
         Socket.LocalPort = GetPortNo()
         Socket.Listen()
-        Form_Main.Socket.SendData("SB5" & Chr(2) & MyInfo.LoginID & Chr(2) & IsExtendDestinationID & Chr(2) & IsExtendGuID & Chr(2) & Socket.LocalPort)
+        Form_Main.Socket.SendData("SB5" & Chr(2) & MyInfo.LoginID & Chr(2) & ExtendDestinationID & Chr(2) & ExtendGuID & Chr(2) & Socket.LocalPort)
     End Sub
 
     ''' <summary>
@@ -1393,7 +1393,7 @@ Partial Public Class Form_Video
         ConnectMode = 0
         Label_State.Text = "대상 컴퓨터에 연결중 입니다."
         Socket.Close()
-        Socket.RemoteHost = GetUserInfo(IsExtendDestinationID).PrivateUserIP
+        Socket.RemoteHost = GetUserInfo(ExtendDestinationID).PrivateUserIP
         Socket.RemotePort = SplitData(4)
         Socket.Connect()
 

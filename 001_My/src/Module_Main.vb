@@ -224,8 +224,8 @@ Module Module_Main
     Public LogoutProcessFlag As Boolean
 
     Public UserinGroup As String
-    Public IsExtendDestinationID As String
-    Public IsExtendGuID As String
+    Public ExtendDestinationID As String
+    Public ExtendGuID As String
 
     '암호화,복호화 객체변수
     Public DES As New DESCryptoServiceProvider
