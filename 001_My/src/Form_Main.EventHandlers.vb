@@ -394,7 +394,7 @@ Partial Public Class Form_Main
         If WorkNode Is Nothing = False Then
             NodeRect = WorkNode.Bounds
             If (e.X >= NodeRect.Left And e.X <= NodeRect.Right) Then
-                WorkNode1 = CType(Me.FavoriteTree.SelectedNode, TreeNode)
+                WorkNode1 = Me.FavoriteTree.SelectedNode
 
                 Dim TempUserInfo As Module_Main.UserInfoType = CType(WorkNode1.Tag, UserInfoType)
                 If Mid(TempUserInfo.LoginID, 1, 1) = "U" Then

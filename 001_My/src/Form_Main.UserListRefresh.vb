@@ -559,7 +559,7 @@ Partial Public Class Form_Main
                             ' offline members are hidden; while the total is still 0, the caption
                             ' stays as the plain name.
                             If GroupUserInfo.TotalCount > 0 Then
-                                GroupNode.Text = GroupUserInfo.LoginName & " (" & CInt(GroupUserInfo.LoginCount) & "/" & CInt(GroupUserInfo.TotalCount) & ")"
+                                GroupNode.Text = GroupUserInfo.LoginName & " (" & GroupUserInfo.LoginCount & "/" & GroupUserInfo.TotalCount & ")"
                             End If
 
                             ' The updated counters are written back to the group node's Tag, so

@@ -613,7 +613,7 @@ Partial Public Class Form_MemoBox
         If DataGridView2.CurrentRow Is Nothing Then Exit Sub
         Dim RV As String
 
-        Dim TempInfo As MemoInfoType = ReceiveMemoList(CInt(DataGridView2.CurrentRow.Index))
+        Dim TempInfo As MemoInfoType = ReceiveMemoList(DataGridView2.CurrentRow.Index)
         Try
             LabelSender.Text = "보낸사람"
             LabelReceiveTime.Text = "받은일자"
@@ -638,7 +638,7 @@ Partial Public Class Form_MemoBox
                 RV = "AW" & TempInfo.MemoID
                 Form_Main.Socket.SendData(RV)
                 TempInfo.ReadCheck = 1
-                ReceiveMemoList(CInt(DataGridView2.CurrentRow.Index)) = TempInfo
+                ReceiveMemoList(DataGridView2.CurrentRow.Index) = TempInfo
             End If
         Catch
         End Try
