@@ -104,7 +104,7 @@ Partial Public Class Form_Dialog
 
                 ' Mode 2 passes the Chr(3)-joined path list on; when no file qualifies, nothing is
                 ' shown.
-                If FileCount > 0 Then InternalDisplayMessage(FileList, 2)
+                If FileCount > 0 Then InternalDisplayMessage(FileList, MessageType.SendFile)
             End If
 
         Catch

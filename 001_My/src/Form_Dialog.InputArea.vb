@@ -24,7 +24,7 @@ Partial Public Class Form_Dialog
                     End If
                 Next
 
-                If FileCount > 0 Then InternalDisplayMessage(FileList, 2)
+                If FileCount > 0 Then InternalDisplayMessage(FileList, MessageType.SendFile)
             End If
         Catch
         Finally
@@ -158,7 +158,7 @@ Partial Public Class Form_Dialog
                 End If
             Next
 
-            If FileCount > 0 Then InternalDisplayMessage(FileList, 2)
+            If FileCount > 0 Then InternalDisplayMessage(FileList, MessageType.SendFile)
         End If
         TextBox.Focus()
     End Sub

@@ -124,7 +124,7 @@ Partial Public Class Form_Dialog
                 '내 RichTextBox
 
                 '모드 변수
-                Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).Mode = 2
+                Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).Mode = FileGetMode.FileWaitOK
 
                 '파일 위치 변수
                 Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).FileOffset = 0
@@ -540,7 +540,7 @@ Partial Public Class Form_Dialog
                 '내 RichTextBox
 
                 '모드 변수
-                Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).Mode = 2
+                Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).Mode = FileGetMode.FileWaitOK
 
                 '파일 위치 변수
                 Me.FileGetInfoList(CInt(Mid(ReceiveString, 2))).FileOffset = 0

@@ -119,7 +119,7 @@ Partial Public Class Form_Main
                                         ' When files were kept, the existing window gets them
                                         ' before it is raised. When none were kept, it is just
                                         ' raised.
-                                        DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, 2)
+                                        DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, MessageType.SendFile)
                                     End If
                                 Else
                                     Exit Sub
@@ -329,7 +329,7 @@ Partial Public Class Form_Main
                         ' The file string is passed after layout and before Show, so the window
                         ' first appears with the file message already in it.
                         If OpenFileDialogSelectCounter > 0 Then
-                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, 2)
+                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, MessageType.SendFile)
                         End If
                         DialogForm.Show()
                         DialogForm.BringToFront()
@@ -389,7 +389,7 @@ Partial Public Class Form_Main
                                             End If
                                         Next
                                         If OpenFileDialogSelectCounter > 0 Then
-                                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, 2)
+                                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, MessageType.SendFile)
                                         End If
                                     Else
                                         Exit Sub
@@ -554,7 +554,7 @@ Partial Public Class Form_Main
                             DialogForm.RichTextBox.ScrollToCaret()
                             DialogForm.WindowState = FormWindowState.Normal
                             If OpenFileDialogSelectCounter > 0 Then
-                                DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, 2)
+                                DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, MessageType.SendFile)
                             End If
                             DialogForm.Show()
                             DialogForm.BringToFront()
@@ -684,7 +684,7 @@ Partial Public Class Form_Main
                         ' Same order as the one-to-one windows: the files are passed after layout,
                         ' then the window is shown and activated.
                         If OpenFileDialogSelectCounter > 0 Then
-                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, 2)
+                            DialogForm.InternalDisplayMessage(OpenFileDialog_FileNames, MessageType.SendFile)
                         End If
                         DialogForm.Show()
                         DialogForm.BringToFront()
