@@ -313,8 +313,8 @@ Partial Public Class Form_Main
                                 ' There are three outcomes: online (1) restores normal input,
                                 ' offline (0) blocks input, and any other state only shows a note
                                 ' that the other person may not answer.
-                                If MemberInfo.LoginState <> 1 Then
-                                    If MemberInfo.LoginState = 0 Then
+                                If MemberInfo.LoginState <> UserLoginStateType.LoginState_Online Then
+                                    If MemberInfo.LoginState = UserLoginStateType.LoginState_Offline Then
                                         Dialog.UserOtherText.Text = "[" & MemberInfo.Position & "] " & MemberInfo.LoginName & " 님은 [" & Temp & "] 상태 입니다."
                                         ' Going offline hides the input box, greys and disables
                                         ' the input panel, and disables the font, invite, file,
@@ -419,17 +419,17 @@ Partial Public Class Form_Main
                                 ' The current user's own non-online state is appended to the
                                 ' banner even when the other user is online. State 0 or any
                                 ' unlisted value puts an empty word in the brackets.
-                                If MyInfo.LoginState <> 1 Then
+                                If MyInfo.LoginState <> UserLoginStateType.LoginState_Online Then
                                     Select Case MyInfo.LoginState
-                                        Case 2
+                                        Case UserLoginStateType.LoginState_Leave
                                             Temp = "자리비움"
-                                        Case 3
+                                        Case UserLoginStateType.LoginState_Busy
                                             Temp = "다른 작업 중"
-                                        Case 4
+                                        Case UserLoginStateType.LoginState_Calling
                                             Temp = "통화 중"
-                                        Case 5
+                                        Case UserLoginStateType.LoginState_Conferencing
                                             Temp = "회의 중"
-                                        Case 6
+                                        Case UserLoginStateType.LoginState_Work
                                             Temp = "외근 중"
                                         Case Else
                                             Temp = ""
