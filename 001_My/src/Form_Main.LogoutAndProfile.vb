@@ -204,23 +204,23 @@ Partial Public Class Form_Main
                             ' through to the Catch.
                             Dim bytes As Byte() = Convert.FromBase64String(DataArray(7))
                             Using ms As System.IO.MemoryStream = New System.IO.MemoryStream(bytes)
-                            Using images As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
-                            ' The photo is redrawn onto a bitmap the size of the picture box. The
-                            ' box then holds a bitmap with its own pixels, independent of the
-                            ' decoded image.
-                            Dim bm As Bitmap = New Bitmap(.ProfileImage.Width, .ProfileImage.Height)
-                            Using g As Graphics = Graphics.FromImage(bm)
-                            ' A white background shows through any transparent areas of the photo.
-                            g.Clear(Color.White)
-                            g.InterpolationMode = InterpolationMode.HighQualityBicubic
-                            ' The photo is stretched to the box without keeping its aspect ratio.
-                            ' The target starts at -1,-1 and is one pixel larger, so for a 100x120
-                            ' box it covers -1..100 by -1..120. This overdraw keeps interpolation
-                            ' from leaving a light line along the edges.
-                            g.DrawImage(images, New Rectangle(-1, -1, .ProfileImage.Width + 1, .ProfileImage.Height + 1), New Rectangle(0, 0, images.Width, images.Height), GraphicsUnit.Pixel)
-                            .ProfileImage.Image = bm
-                            End Using
-                            End Using
+                                Using images As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                                    ' The photo is redrawn onto a bitmap the size of the picture box. The
+                                    ' box then holds a bitmap with its own pixels, independent of the
+                                    ' decoded image.
+                                    Dim bm As Bitmap = New Bitmap(.ProfileImage.Width, .ProfileImage.Height)
+                                    Using g As Graphics = Graphics.FromImage(bm)
+                                        ' A white background shows through any transparent areas of the photo.
+                                        g.Clear(Color.White)
+                                        g.InterpolationMode = InterpolationMode.HighQualityBicubic
+                                        ' The photo is stretched to the box without keeping its aspect ratio.
+                                        ' The target starts at -1,-1 and is one pixel larger, so for a 100x120
+                                        ' box it covers -1..100 by -1..120. This overdraw keeps interpolation
+                                        ' from leaving a light line along the edges.
+                                        g.DrawImage(images, New Rectangle(-1, -1, .ProfileImage.Width + 1, .ProfileImage.Height + 1), New Rectangle(0, 0, images.Width, images.Height), GraphicsUnit.Pixel)
+                                        .ProfileImage.Image = bm
+                                    End Using
+                                End Using
                             End Using
                         Else
                             .ProfileImage.Visible = True

@@ -651,42 +651,42 @@ Partial Public Class Form_Main
             If MyInfo.PhotoImage <> "" Then
                 Try
 
-                Dim UserImage As Bitmap
-                Dim bytes As Byte()
-                Dim Canvas As Graphics
-                Dim MemoryImage As System.Drawing.Image
-                Dim Memory As System.IO.MemoryStream
+                    Dim UserImage As Bitmap
+                    Dim bytes As Byte()
+                    Dim Canvas As Graphics
+                    Dim MemoryImage As System.Drawing.Image
+                    Dim Memory As System.IO.MemoryStream
 
-                ' Stretch mode is set and any earlier region is removed before the new photo is
-                ' drawn.
-                MyImage.SizeMode = PictureBoxSizeMode.StretchImage
-                MyImage.Region = Nothing
+                    ' Stretch mode is set and any earlier region is removed before the new photo is
+                    ' drawn.
+                    MyImage.SizeMode = PictureBoxSizeMode.StretchImage
+                    MyImage.Region = Nothing
 
-                ' PhotoImage holds Base64 text. Invalid text throws a FormatException, which the
-                ' Catch around the photo swallows, so only the photo is skipped.
-                bytes = System.Convert.FromBase64String(MyInfo.PhotoImage)
+                    ' PhotoImage holds Base64 text. Invalid text throws a FormatException, which the
+                    ' Catch around the photo swallows, so only the photo is skipped.
+                    bytes = System.Convert.FromBase64String(MyInfo.PhotoImage)
 
-                'MemoryStream에 복호화된 바이트 배열 불러오기
-                Memory = New System.IO.MemoryStream(bytes)
-                '복호화된  Image불러오기 
-                MemoryImage = System.Drawing.Image.FromStream(Memory)
+                    'MemoryStream에 복호화된 바이트 배열 불러오기
+                    Memory = New System.IO.MemoryStream(bytes)
+                    '복호화된  Image불러오기 
+                    MemoryImage = System.Drawing.Image.FromStream(Memory)
 
-                ' The bitmap matches the picture box size and starts with a white background, so
-                ' any area the photo does not cover stays white.
-                UserImage = New Bitmap(MyImage.Width, MyImage.Height)
+                    ' The bitmap matches the picture box size and starts with a white background, so
+                    ' any area the photo does not cover stays white.
+                    UserImage = New Bitmap(MyImage.Width, MyImage.Height)
 
-                Canvas = Graphics.FromImage(UserImage)
-                Canvas.Clear(Color.White)
-                Canvas.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                ' The destination starts at (-1,-1) and is one pixel larger, while the source
-                ' starts at (1,1) with the photo's full size. For a 64x64 box and a 100x100 photo,
-                ' source pixels from (1,1), 100 wide and high, are scaled into a 65x65 area, and
-                ' one output row and column fall off the top-left edge.
-                Canvas.DrawImage(MemoryImage, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(1, 1, MemoryImage.Width, MemoryImage.Height), GraphicsUnit.Pixel)
-                MyImage.Image = UserImage
-                Canvas.Dispose()
-                MemoryImage.Dispose()
-                Memory.Dispose()
+                    Canvas = Graphics.FromImage(UserImage)
+                    Canvas.Clear(Color.White)
+                    Canvas.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                    ' The destination starts at (-1,-1) and is one pixel larger, while the source
+                    ' starts at (1,1) with the photo's full size. For a 64x64 box and a 100x100 photo,
+                    ' source pixels from (1,1), 100 wide and high, are scaled into a 65x65 area, and
+                    ' one output row and column fall off the top-left edge.
+                    Canvas.DrawImage(MemoryImage, New Rectangle(-1, -1, MyImage.Width + 1, MyImage.Height + 1), New Rectangle(1, 1, MemoryImage.Width, MemoryImage.Height), GraphicsUnit.Pixel)
+                    MyImage.Image = UserImage
+                    Canvas.Dispose()
+                    MemoryImage.Dispose()
+                    Memory.Dispose()
                 Catch
                 End Try
 
