@@ -264,7 +264,10 @@ Partial Public Class Form_Main
                     ' Each open chat window is adjusted next. When the user went offline, file
                     ' sends and downloads involving that user are cancelled in every window,
                     ' whatever its type.
-                    For Each Dialog In UserDialogList.Values
+                    Dim Dialogs(UserDialogList.Count - 1) As Form_Dialog
+                    UserDialogList.Values.CopyTo(Dialogs, 0)
+                    For Each Dialog In Dialogs
+                        If Dialog.IsDisposed Then Continue For
                         If SplitData(1) = "0" Then
                             Dialog.FileSendCancel("", SplitData(0))
                             Dialog.FileDownloadCancel("", SplitData(0))
