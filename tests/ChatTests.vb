@@ -11,11 +11,13 @@ Public Class ChatTests
         End Get
     End Property
 
-    ' The chat window whose participants are exactly these users (the test client included).
+    ' The chat window whose participants are exactly these users (the test client included), once it
+    ' is shown: a window is listed while it is still being built, and closing it then disposes it
+    ' without its FormClosing.
     Public Shared Function FindDialog(ByVal ParamArray UserIDs() As String) As Form_Dialog
         Dim Found As Form_Dialog = Nothing
         WaitFor(Function()
-                    Found = Dialogs.Find(Function(D) UI(Function() D.DialogUserList.Count = UserIDs.Length AndAlso Array.TrueForAll(UserIDs, Function(ID) D.DialogUserList.ContainsKey(ID))))
+                    Found = Dialogs.Find(Function(D) UI(Function() D.IsHandleCreated AndAlso D.DialogUserList.Count = UserIDs.Length AndAlso Array.TrueForAll(UserIDs, Function(ID) D.DialogUserList.ContainsKey(ID))))
                     Return Found IsNot Nothing
                 End Function)
         Return Found
