@@ -192,9 +192,7 @@ Partial Public Class Form_Main
             End If
 
             '모든 대화창에 대한 처리(나의 상태변경으로 인한 대화창 경고문 출력처리 및 그외 처리)
-            Dim Dialogs(UserDialogList.Count - 1) As Form_Dialog
-            UserDialogList.Values.CopyTo(Dialogs, 0)
-            For Each UserDialog As Form_Dialog In Dialogs
+            For Each UserDialog As Form_Dialog In UserDialogList.Values.ToArray
                 If UserDialog.IsDisposed Then Continue For
                 With UserDialog
                     ' DialogType 0 is handled as a personal chat and 1 as a group chat. Windows

@@ -264,9 +264,7 @@ Partial Public Class Form_Main
                     ' Each open chat window is adjusted next. When the user went offline, file
                     ' sends and downloads involving that user are cancelled in every window,
                     ' whatever its type.
-                    Dim Dialogs(UserDialogList.Count - 1) As Form_Dialog
-                    UserDialogList.Values.CopyTo(Dialogs, 0)
-                    For Each Dialog In Dialogs
+                    For Each Dialog In UserDialogList.Values.ToArray
                         If Dialog.IsDisposed Then Continue For
                         If SplitData(1) = "0" Then
                             Dialog.FileSendCancel("", SplitData(0))
