@@ -142,6 +142,20 @@ Public Class RemoteTests
         End Using
     End Sub
 
+    ' The agent's waiting link, closed on RB6 before anyone connects, stays closed and raises no close.
+    <Fact>
+    Public Sub WaitingLink_ClosedBeforeAnyoneConnects_StaysClosedAndQuiet()
+        Dim Link As New Class_xSocket
+        Dim Closes As Integer
+        AddHandler Link.SocketClose, Sub(Code) Closes += 1
+        Link.LocalPort = FreePort()
+        Link.Listen()
+        Link.Close()
+        Thread.Sleep(500)
+        Assert.False(Link.IsConnect)
+        Assert.Equal(0, Closes)
+    End Sub
+
     <Fact>
     Public Sub Viewer_ShowsTheAgentsTilesAndAnswersAD()
         Using Session As New RemoteSession

@@ -78,15 +78,14 @@ Public Class Class_xSocket
     '클라이언트 접속 요청 대기
     Private Sub AcceptComplete(ByVal ar As IAsyncResult)
         Try
-            IsConnect = True
-
             UserSocket = ListenSocket.EndAccept(ar)
+            IsConnect = True
 
             '데이터 수신
             UserSocket.BeginReceive(InternalReceiveBuffer, 0, InternalReceiveBuffer.Length, System.Net.Sockets.SocketFlags.None, AddressOf ReceiveComplete, Nothing)
             RaiseEvent SocketAccept()
         Catch
-            RaiseEvent SocketClose(3)
+            If SocketCloseFlag = False Then RaiseEvent SocketClose(3)
         End Try
     End Sub
 
